@@ -556,6 +556,43 @@ Public Class LeveLineComms
     End Sub
 
     ''' <summary>
+    ''' Reads the clock back in the HHMMSSDDMMYY layout that PcSetDateTime sends, as "$H" + 12
+    ''' digits + "*hh".
+    ''' </summary>
+    Public Sub PcGetDateTime(ByRef dt As DateTime)
+
+        ' Send command
+        Cmd = "$H"
+        PcAppendChk()
+
+        ' Wait for any turn around time from previous command
+        WaitTurnAround()
+
+        With Port
+            .ReadTimeout = 500
+            .DiscardInBuffer()
+            .Write(Cmd & vbLf)
+            Resp = .ReadLine()
+
+            ' Start turnaround timer
+            StartTurnAround(PcTurnAroundTicks)
+
+            If Resp.Length <> 17 OrElse
+               Resp(1) <> "H"c OrElse
+               Not PcCheckResp() OrElse
+               Not AllDigits(Resp, 2, 12) Then Throw New InvalRespException(Cmd, Resp)
+
+            ' An out-of-range field throws from the DateTime constructor and is rethrown as
+            ' InvalRespException.
+            Try
+                dt = New DateTime(Convert.ToInt32(Resp.Substring(12, 2)) + 2000, Convert.ToInt32(Resp.Substring(10, 2)), Convert.ToInt32(Resp.Substring(8, 2)), Convert.ToInt32(Resp.Substring(2, 2)), Convert.ToInt32(Resp.Substring(4, 2)), Convert.ToInt32(Resp.Substring(6, 2)))
+            Catch
+                Throw New InvalRespException(Cmd, Resp)
+            End Try
+        End With
+    End Sub
+
+    ''' <summary>
     ''' Nothing sends twelve zeros, which PcGetLogStartDateTime maps back to Nothing. Otherwise
     ''' the layout is the same HHMMSSDDMMYY as PcSetDateTime.
     ''' </summary>
@@ -1026,6 +1063,103 @@ Public Class LeveLineComms
 
         End With
 
+    End Sub
+
+#End Region
+
+#Region "Log Data Methods"
+
+    ' A log entry is 14 bytes: flags (bit 0 measurement, bit 1 event), time as binary hour,
+    ' minute, second, tenths, day, month and year - 2000, pressure as Int32 in 0.01 mbar and
+    ' temperature as Int16 in 0.01 C, both little-endian. EC probes and meters append EC as
+    ' Int32 in uS/cm, so their entries are 18 bytes. An entry past the end of the log has no
+    ' flags set.
+    Private Const LogEntrySize As Integer = 14
+    Private Const ECLogEntrySize As Integer = 18
+
+    ''' <summary>
+    ''' Frame "$M" + one entry + "*hh" + LF, in answer to "$M" + entry number (6 digits, from 0).
+    ''' </summary>
+    Public Sub PcGetLogEntry(entryNr As Integer, ByRef isMeasure As Boolean, ByRef time As DateTime, ByRef temp As Double, ByRef press As Double, ByRef isEvent As Boolean)
+        PcReadLogFrame("M"c, entryNr, LogEntrySize)
+        DecodeLogEntry(2, isMeasure, time, temp, press, isEvent)
+    End Sub
+
+    ''' <summary>
+    ''' As PcGetLogEntry, with the 18-byte EC entry.
+    ''' </summary>
+    Public Sub PcGetECLogEntry(entryNr As Integer, ByRef isMeasure As Boolean, ByRef time As DateTime, ByRef temp As Double, ByRef press As Double, ByRef isEvent As Boolean, ByRef EC As Double)
+        PcReadLogFrame("M"c, entryNr, ECLogEntrySize)
+        DecodeLogEntry(2, isMeasure, time, temp, press, isEvent)
+        EC = BitConverter.ToInt32(BinResp, 2 + LogEntrySize)
+    End Sub
+
+    ''' <summary>
+    ''' Frame "$N" + LogEntriesPerBlock entries + "*hh" + LF, in answer to "$N" + number of the
+    ''' first entry (6 digits). The arrays need at least LogEntriesPerBlock elements.
+    ''' </summary>
+    Public Sub PcGetLogEntries(entryNr As Integer, isMeasure() As Boolean, time() As DateTime, temp() As Double, press() As Double, isEvent() As Boolean)
+        PcReadLogFrame("N"c, entryNr, LogEntriesPerBlock * LogEntrySize)
+        For i As Integer = 0 To LogEntriesPerBlock - 1
+            DecodeLogEntry(2 + i * LogEntrySize, isMeasure(i), time(i), temp(i), press(i), isEvent(i))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' As PcGetLogEntries, with LogEntriesPerBlock 18-byte EC entries.
+    ''' </summary>
+    Public Sub PcGetECLogEntries(entryNr As Integer, isMeasure() As Boolean, time() As DateTime, temp() As Double, press() As Double, isEvent() As Boolean, EC() As Double)
+        PcReadLogFrame("N"c, entryNr, LogEntriesPerBlock * ECLogEntrySize)
+        For i As Integer = 0 To LogEntriesPerBlock - 1
+            DecodeLogEntry(2 + i * ECLogEntrySize, isMeasure(i), time(i), temp(i), press(i), isEvent(i))
+            EC(i) = BitConverter.ToInt32(BinResp, 2 + i * ECLogEntrySize + LogEntrySize)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Sends "$" + letter + entry number and reads the binary frame of dataSize data bytes that
+    ''' answers it, checked for the echoed letter and the checksum.
+    ''' </summary>
+    Private Sub PcReadLogFrame(letter As Char, entryNr As Integer, dataSize As Integer)
+
+        ' Send command
+        Cmd = "$" & letter & entryNr.ToString("D6")
+        PcAppendChk()
+
+        ' Wait for any turn around time from previous command
+        WaitTurnAround()
+
+        With Port
+            .ReadTimeout = 500
+            .DiscardInBuffer()
+            .Write(Cmd & vbLf)
+            ' "$" + letter + data + "*hh" + LF.
+            ReadBinResp(dataSize + 6)
+
+            ' Start turnaround timer
+            StartTurnAround(PcTurnAroundTicks)
+
+            If BinResp(1) <> AscW(letter) OrElse
+               Not PcCheckBinResp() Then Throw New InvalRespException(Cmd, Encoding.ASCII.GetString(BinResp))
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Decodes the entry at pos of BinResp. The time of an entry that is not a measurement is
+    ''' not read; an impossible time in a measurement is rethrown as InvalRespException.
+    ''' </summary>
+    Private Sub DecodeLogEntry(pos As Integer, ByRef isMeasure As Boolean, ByRef time As DateTime, ByRef temp As Double, ByRef press As Double, ByRef isEvent As Boolean)
+        isMeasure = (BinResp(pos) And 1) <> 0
+        isEvent = (BinResp(pos) And 2) <> 0
+        If isMeasure Then
+            Try
+                time = New DateTime(BinResp(pos + 7) + 2000, BinResp(pos + 6), BinResp(pos + 5), BinResp(pos + 1), BinResp(pos + 2), BinResp(pos + 3), BinResp(pos + 4) * 100)
+            Catch
+                Throw New InvalRespException(Cmd, Encoding.ASCII.GetString(BinResp))
+            End Try
+        End If
+        press = BitConverter.ToInt32(BinResp, pos + 8) / 100
+        temp = BitConverter.ToInt16(BinResp, pos + 12) / 100
     End Sub
 
 #End Region

@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Management
 Imports System.ComponentModel
 Imports System.Windows.Forms.DataVisualization.Charting
+Imports LeveLink.Units
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form

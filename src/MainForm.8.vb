@@ -7,16 +7,6 @@ Imports System.Management
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    ' Text strings
-    Private Const LevelNotCalcWarnMsg As String = "Corrections have not yet been applied." & vbCrLf & vbCrLf & "Are you sure you want to export the water level data?"
-    Private Const FileOutputErrMsg As String = "An error occurred while trying to create the file." & vbCrLf & vbCrLf & "If you are overwriting an existing file, make sure that the file is not already open in another application."
-
-    ' Constants
-    Private Const BaroOffsetMin As Double = -2000.0R
-    Private Const BaroOffsetMax As Double = 2000.0R
-    Private Const AbsBaroOffsetDefault As Double = 1013.0R
-    Private Const LevelOffsetMax As Double = 10000.0R
-
     '==============================================================================
     ' Water data load
 

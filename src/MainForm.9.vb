@@ -3,13 +3,10 @@ Imports System.Globalization
 Imports System.IO
 Imports System.Threading
 Imports System.Windows.Forms.DataVisualization.Charting
+Imports Cursor = System.Windows.Forms.Cursor
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
-
-    Private Const GoogleErrMsg As String = "No Position Data." & vbCrLf & vbCrLf & _
-                                           "In order to export to Google Earth, you must have a valid deployment position." & vbCrLf & vbCrLf & _
-                                           "Click the Setup tab, download a valid deployment position to the LeveLine probe, then return to this tab and upload the status and ID from the probe."
 
     Private Sub ExportGoogle(ByVal dataGrid As DataGridView, ByVal site As SiteInfo, ByVal prOrLevHeading As String, ByVal prOrLevFormat As String, ByVal prOrLevUnits As String, ByVal fileName As String)
 
@@ -494,14 +491,11 @@ Partial Public Class MainForm
             selectLog.IsGauge = dataLog.IsGauge
             selectLog.Site = dataLog.Site
             ' SelectedRows does not follow grid order, so sorting by Index keeps the entries in
-            ' time order. Only the timestamp, pressure and temperature columns are carried over.
+            ' time order. The entries behind the rows are carried over as uploaded, in mbar and
+            ' degrees C, whatever units the grid shows.
             selectLog.Entries = (From r As DataGridViewRow In dataGrid.SelectedRows
                                  Order By r.Index
-                                 Select New PressEntry With {
-                                    .Tag = CDate(r.Cells(0).Value),
-                                    .Press = CDec(r.Cells(2).Value),
-                                    .Temp = CDec(r.Cells(3).Value)
-                                 }).ToList()
+                                 Select DirectCast(r.DataBoundItem, PressEntry)).ToList()
             Return selectLog
         Else
             ' Without a selection the same log object is returned, not a copy.

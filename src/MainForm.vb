@@ -463,9 +463,9 @@ Partial Public Class MainForm
     Private BattLifeStr As String
     Private Logging As Boolean
     Private Scheduled As Boolean
-    Private BaroLog As PressLog
-    Private WaterLog As PressLog
-    Private LevelData As LevelLog
+    Private BaroLog As New PressLog
+    Private WaterLog As New PressLog
+    Private LevelData As New LevelLog
 
 #End Region
 
