@@ -1,0 +1,101 @@
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+
+''' <summary>
+''' Drives the program's MainForm as a user would: clicks its controls, and answers the message
+''' boxes, selection dialogs and file dialogs that they open, in the order queued.
+''' </summary>
+Friend NotInheritable Class Ui
+    Implements IDisposable
+
+    Public ReadOnly Form As MainForm
+    ''' <summary>The text of every message box that appeared, in order.</summary>
+    Public ReadOnly Messages As New List(Of String)
+
+    Private ReadOnly Answers As New Queue(Of KeyValuePair(Of String, String))
+    Private WithEvents Watch As New System.Windows.Forms.Timer With {.Interval = 50}
+
+    Public Sub New()
+        ' Posts from the upload worker come back to this thread through its message queue.
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Form = New MainForm()
+        Form.Show()
+        Application.DoEvents()
+        Watch.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Queues the button (by its text) that answers the next dialog, and for a file dialog the
+    ''' file name typed into it first.
+    ''' </summary>
+    Public Sub Answer(button As String, Optional fileName As String = Nothing)
+        Answers.Enqueue(New KeyValuePair(Of String, String)(button, fileName))
+    End Sub
+
+    Public Sub Click(control As Button)
+        control.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Pumps messages until the condition holds, failing after the timeout.</summary>
+    Public Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 30)
+        Dim limit As DateTime = DateTime.Now.AddSeconds(seconds)
+        While Not condition()
+            If DateTime.Now > limit Then Throw New TimeoutException("The form did not reach the expected state.")
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+
+    Private Sub Watch_Tick(sender As Object, e As EventArgs) Handles Watch.Tick
+        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If open Is Form OrElse Not open.Visible OrElse Not open.Modal Then Continue For
+            Dim text As FieldInfo = open.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+            If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(open)))
+            ' A dialog nobody expected is cancelled, and the test sees it in Messages.
+            Dim answer As KeyValuePair(Of String, String) = If(Answers.Count > 0, Answers.Dequeue(), New KeyValuePair(Of String, String)("Cancel", Nothing))
+            If answer.Value IsNot Nothing Then
+                TypeFileName(open, answer.Value)
+            End If
+            Dim button As Button = FindButton(open, answer.Key)
+            If button Is Nothing Then
+                Messages.Add("No button " & answer.Key & " in " & open.Text)
+                open.Close()
+            Else
+                button.PerformClick()
+            End If
+            Return
+        Next
+    End Sub
+
+    Private Sub TypeFileName(dialogForm As Form, fileName As String)
+        For Each dialog As FileDialog In {DirectCast(Form.SaveDialog, FileDialog), Form.OpenDialog}
+            If GetType(FileDialog).GetField("form", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog) Is dialogForm Then
+                Dim box As ComboBox = DirectCast(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog), ComboBox)
+                box.Text = fileName
+            End If
+        Next
+    End Sub
+
+    Private Shared Function FindButton(parent As Control, text As String) As Button
+        For Each child As Control In parent.Controls
+            Dim button As Button = TryCast(child, Button)
+            If button IsNot Nothing AndAlso button.Visible AndAlso button.Text.Replace("&", "") = text Then Return button
+            Dim inner As Button = FindButton(child, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Throws the form away without its closing prompts, which the tests of closing answer.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Watch.Dispose()
+        Form.SerPort.Close()
+        Form.Dispose()
+        Application.DoEvents()
+    End Sub
+
+End Class
