@@ -7,12 +7,12 @@ Public Class StartTests
     <Fact>
     Public Sub MainFormShowsItsFourTabsWithTheSavedUnits()
         Global.LeveLink.My.MySettings.Default.PressUnits = 2
-        Using ui As New Ui()
-            Assert.Equal({"Setup", "Baro Logger Data", "Level Logger Data", "Level Data Correction"},
-                         ui.Form.MainTabControl.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text).ToArray())
-            Assert.Equal(2, ui.Form.SetupPressUnitsVal.SelectedIndex)
-            Assert.Equal("Pressure (mmHg)", ui.Form.BaroPressColumn.HeaderText)
-        End Using
+        Ui.Run(Sub(ui)
+                   Assert.Equal({"Setup", "Baro Logger Data", "Level Logger Data", "Level Data Correction"},
+                                ui.Form.MainTabControl.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text).ToArray())
+                   Assert.Equal(2, ui.Form.SetupPressUnitsVal.SelectedIndex)
+                   Assert.Equal("Pressure (mmHg)", ui.Form.BaroPressColumn.HeaderText)
+               End Sub)
         Global.LeveLink.My.MySettings.Default.PressUnits = 0
     End Sub
 

@@ -10,15 +10,47 @@ Friend NotInheritable Class Ui
     Implements IDisposable
 
     Public ReadOnly Form As MainForm
-    ''' <summary>The text of every message box that appeared, in order.</summary>
+    '''<summary>The text of every message box that appeared, in order.</summary>
     Public ReadOnly Messages As New List(Of String)
 
     Private ReadOnly Answers As New Queue(Of KeyValuePair(Of String, String))
     Private WithEvents Watch As New System.Windows.Forms.Timer With {.Interval = 50}
 
-    Public Sub New()
-        ' Posts from the upload worker come back to this thread through its message queue.
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+    ' Mono's Windows Forms wants every form on one thread, so all tests share one UI thread.
+    Private Shared Marshaller As Control
+
+    ''' <summary>
+    ''' Runs a test on the UI thread with a new MainForm shown, and throws what the test threw.
+    ''' </summary>
+    Public Shared Sub Run(test As Action(Of Ui))
+        If Marshaller Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            Dim thread As New Thread(Sub()
+                                         ' Posts from the upload worker come back to this thread.
+                                         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+                                         Marshaller = New Control()
+                                         Marshaller.CreateControl()
+                                         ready.Set()
+                                         Application.Run()
+                                     End Sub) With {.IsBackground = True}
+            thread.SetApartmentState(ApartmentState.STA)
+            thread.Start()
+            ready.WaitOne()
+        End If
+        Dim failure As Exception = Nothing
+        Marshaller.Invoke(New MethodInvoker(Sub()
+                                                Try
+                                                    Using ui As New Ui()
+                                                        test(ui)
+                                                    End Using
+                                                Catch ex As Exception
+                                                    failure = ex
+                                                End Try
+                                            End Sub))
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Private Sub New()
         Form = New MainForm()
         Form.Show()
         Application.DoEvents()
@@ -93,6 +125,10 @@ Friend NotInheritable Class Ui
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Dispose()
+        ' The form's timers belong to no container that its Dispose knows of, so they are
+        ' stopped here before they poll a port that is gone.
+        Form.SetupUpdateTimer.Dispose()
+        Form.StartStopLogButtonTimer.Dispose()
         Form.SerPort.Close()
         Form.Dispose()
         Application.DoEvents()
