@@ -320,6 +320,7 @@ Partial Public Class MainForm
         If MeterDetected Then
             ' Stop before any configuration is read from or written to a meter.
             MessageBox.Show(SetupDetMeterErrMsg, "Connect", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            SetupTabDisconnect()    ' Let go of the meter's port.
             EnableConnectButtons()  ' Re-enable buttons in the connect panel.
             Exit Sub            ' Go no further
         End If
