@@ -65,7 +65,14 @@ Friend NotInheritable Class Ui
         Answers.Enqueue(New KeyValuePair(Of String, String)(button, fileName))
     End Sub
 
+    '''<summary>Clicks a button, going to its tab first as a user must.</summary>
     Public Sub Click(control As Button)
+        Dim parent As Control = control.Parent
+        While Not TypeOf parent Is TabPage
+            parent = parent.Parent
+        End While
+        Form.MainTabControl.SelectedTab = DirectCast(parent, TabPage)
+        Application.DoEvents()
         control.PerformClick()
         Application.DoEvents()
     End Sub
