@@ -28,6 +28,9 @@
  * What this library does, ON PTY FILE DESCRIPTORS ONLY:
  *   - tcsetattr applies the requested settings (speed, modes, control chars)
  *     but with 8 data bits, no parity and 1 stop bit, instead of refusing;
+ *   - read() that finds the other end of the pty gone (a read of 0 bytes, which
+ *     Mono's SerialPort would hand on as "no data" again and again) fails with
+ *     EIO instead, as a read from an unplugged USB serial adapter does;
  *   - TIOCMGET/TIOCMSET/TIOCMBIS/TIOCMBIC keep the modem bits in memory per fd.
  *     A newly opened fd starts as an adapter with a connected device: DTR, RTS,
  *     CTS, DSR and CD on. Only the outputs DTR and RTS can be changed. close()
@@ -49,6 +52,7 @@
 #include <sys/stat.h>
 #include <sys/sysmacros.h>
 #include <termios.h>
+#include <unistd.h>
 
 #define MAX_FDS 1024
 #define SETTABLE_BITS (TIOCM_DTR | TIOCM_RTS)
@@ -146,4 +150,19 @@ int tcsetattr(int fd, int optional_actions, const struct termios *termios_p)
         return real_tcsetattr(fd, optional_actions, &t);
     }
     return real_tcsetattr(fd, optional_actions, termios_p);
+}
+
+ssize_t read(int fd, void *buf, size_t count)
+{
+    static ssize_t (*real_read)(int, void *, size_t);
+    if (!real_read)
+        real_read = (ssize_t (*)(int, void *, size_t))dlsym(RTLD_NEXT, "read");
+
+    ssize_t n = real_read(fd, buf, count);
+    struct stat st;
+    if (n == 0 && count > 0 && is_pty(fd, &st)) {
+        errno = EIO;
+        return -1;
+    }
+    return n;
 }
