@@ -10,6 +10,9 @@ Public Class DataTabTests
     ' Ten baro readings, a quarter of an hour apart, so the upload takes a full and a part block.
     Private Shared ReadOnly Baro As String = String.Concat(Enumerable.Range(0, 10).Select(
         Function(i) String.Format("2026-12-01 {0:00}:{1:00}:00,{2}.00,{3:0.00}", 10 + i \ 4, (i Mod 4) * 15, 1000 + i, 10 + i / 10) & vbLf))
+    ' Enough readings for an upload to be stopped halfway.
+    Private Shared ReadOnly Many As String = String.Concat(Enumerable.Range(0, 4000).Select(
+        Function(i) New DateTime(2026, 12, 1).AddSeconds(i).ToString("yyyy-MM-dd HH:mm:ss") & ",1000.00,10.00" & vbLf))
     Private Const EC As String = "2026-12-01 10:00:00,1098.07,25.00,53087" & vbLf & "2026-12-01 10:00:10.5,1099.00,15.00,1000,E" & vbLf
 
     Friend Shared Function TempFile(extension As String) As String
@@ -91,8 +94,7 @@ Public Class DataTabTests
 
     <Fact>
     Public Sub UploadThatLosesTheProbeReportsACommunicationError()
-        Dim many As String = String.Concat(Enumerable.Range(0, 4000).Select(Function(i) DateTime.Parse("2026-12-01").AddSeconds(i).ToString("yyyy-MM-dd HH:mm:ss") & ",1000.00,10.00" & vbLf))
-        Dim probe As New ProbeStandIn("10000010", "A001", many)
+        Dim probe As New ProbeStandIn("10000010", "A001", Many)
         Ui.Run(Sub(ui)
                    ui.Answer("OK")
                    ui.Click(ui.Form.BaroDataUploadButton)
@@ -101,6 +103,21 @@ Public Class DataTabTests
                    Assert.Equal("An error occurred while trying to communicate with the Meter/Probe.", ui.Messages.Single())
                    Assert.InRange(ui.Form.BaroDataGrid.Rows.Count, 0, 3999)
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AbortStopsTheUploadWithTheRecordsReadSoFar()
+        Using probe As New ProbeStandIn("10000010", "A001", Many)
+            Ui.Run(Sub(ui)
+                       ui.Click(ui.Form.BaroDataUploadButton)
+                       ui.Answer("Yes")
+                       ui.Click(ui.Form.BaroUploadAbortButton)
+                       ui.WaitFor(Function() ui.Form.SetupConnectButton.Enabled)
+                       Assert.Equal({"Are you sure you want to abort the data upload?"}, ui.Messages)
+                       Assert.InRange(ui.Form.BaroDataGrid.Rows.Count, 0, 3999)
+                       Assert.Equal(ui.Form.BaroDataGrid.Rows.Count, ui.Form.BaroDataChart.Series(1).Points.Count)
+                   End Sub)
+        End Using
     End Sub
 
     <Fact>

@@ -192,7 +192,7 @@ Public Class SetupTests
                            .SetupUserLogIntMins.Value = 15
                            .SetupUserEventActiveCheckBox.Checked = True
                            .SetupUserEventIntMins.Value = 5
-                           ' A level limit of 0.25 m is 25 tenths of a dbar... sent as pressure.
+                           ' A level limit of 0.25 m goes to the probe as the pressure limit 25.
                            .SetupUserPressLimitVal.Value = 0.25D
                            .SetupUserTempLimitCheckBox.Checked = True
                            .SetupUserTempLimitVal.Value = 1.5D
