@@ -247,6 +247,30 @@ Public Class DataTabTests
     End Sub
 
     <Fact>
+    Public Sub ExportGoogleEarthOfBaroDataGivesPressureAndTemperature()
+        Dim kml As String = TempFile(".kml")
+        Using probe As New ProbeStandIn("10000010", "A001", Baro)
+            Ui.Run(Sub(ui)
+                       ui.Click(ui.Form.SetupConnectButton)
+                       ui.Form.SetupUserSiteLatHemi.SelectedItem = "S"
+                       ui.Form.SetupUserSiteLatDeg.Value = 45
+                       ui.Form.SetupUserSiteLonDeg.Value = 170
+                       ui.Click(ui.Form.SetupUpdateSitePosButton)
+                       ui.Answer("Yes")
+                       Upload(ui, ui.Form.BaroDataUploadButton)
+                       ui.Answer("Save", kml)
+                       ui.Click(ui.Form.BaroExportGoogleButton)
+                   End Sub)
+        End Using
+        Dim text As String = File.ReadAllText(kml)
+        Assert.Contains("<coordinates>170.0000000,-45.0000000,0</coordinates>", text)
+        ' Ten readings from 1000 to 1009 mbar and 10.0 to 10.9 C.
+        Assert.Contains("<b>Min:</b> 1000.0 mbar on 12/01/2026 at 10:00:00.0<br><b>Range:</b> 9.0 mbar<br><b>Avg:</b> 1004.5 mbar", text)
+        Assert.Contains("<b>Max:</b> 10.90 °C on 12/01/2026 at 12:15:00.0", text)
+        File.Delete(kml)
+    End Sub
+
+    <Fact>
     Public Sub ExportChartImageInEachFormatOfTheFilter()
         Dim files As String() = {".png", ".jpg", ".bmp", ".gif", ".tiff"}.Select(Function(e) TempFile(e)).ToArray()
         Dim emf As String = TempFile(".emf")
