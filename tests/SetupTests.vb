@@ -14,6 +14,13 @@ Public Class SetupTests
         Assert.True(ui.Form.SetupDisconnectButton.Enabled)
     End Sub
 
+    '''<summary>Waits four live-reading ticks, so the trends compare readings of the probe.</summary>
+    Private Shared Sub WaitForSteadyTrend(ui As Ui)
+        Dim ticks As Integer = 0
+        AddHandler ui.Form.SetupUpdateTimer.Tick, Sub() ticks += 1
+        ui.WaitFor(Function() ticks >= 4)
+    End Sub
+
     <Fact>
     Public Sub ConnectOverSdi12ShowsTheProbe()
         Using probe As New ProbeStandIn("12345670", "G003", Level)
@@ -273,9 +280,7 @@ Public Class SetupTests
                        ui.Answer("OK")
                        ui.Click(ui.Form.SetupCalECButton)
                        Assert.StartsWith("Temperature and/or EC readings unstable.", ui.Messages.Last())
-                       Dim ticks As Integer = 0
-                       AddHandler ui.Form.SetupUpdateTimer.Tick, Sub() ticks += 1
-                       ui.WaitFor(Function() ticks >= 4)
+                       WaitForSteadyTrend(ui)
                        ' A standard far from the reading is questioned; Cancel stops.
                        ui.Form.SetupLastECSTDVal.Value = 12880
                        ui.Answer("Cancel")
@@ -299,9 +304,7 @@ Public Class SetupTests
         Using probe As New ProbeStandIn("20000071", "A010", "2026-12-01 10:00:00,1100.00,2.00,1400" & vbLf)
             Ui.Run(Sub(ui)
                        Connect(ui)
-                       Dim ticks As Integer = 0
-                       AddHandler ui.Form.SetupUpdateTimer.Tick, Sub() ticks += 1
-                       ui.WaitFor(Function() ticks >= 4)
+                       WaitForSteadyTrend(ui)
                        ui.Answer("OK")
                        ui.Click(ui.Form.SetupCalECButton)
                        Assert.StartsWith("Temperature must be between 5C and 40C", ui.Messages.Single())
