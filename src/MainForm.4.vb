@@ -16,6 +16,7 @@ Partial Public Class MainForm
         Initializing = False
 
         ' Add any initialization after the InitializeComponent() call.
+        ButtonHighlightColor = Color.Yellow                             ' marks an Update button whose setting differs
 
         ' As of release 1.1.0, all comms with probe, text file, and Excel file is done in a separate class.
         LeveLine = New LeveLineComms(SerPort)                           ' create instance of comms class

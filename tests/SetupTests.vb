@@ -1,3 +1,6 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+
 ''' <summary>
 ''' The Setup tab's jobs, each started from its control against the probe stand-in.
 ''' </summary>
@@ -126,8 +129,11 @@ Public Class SetupTests
                            ' A "$" typed at the end is taken out again.
                            .SetupUserSiteIdentVal.Text = "Well 7"
                            .SetupUserSiteIdentVal.AppendText("$")
+                           ' The Update button is highlighted until it has sent the ident.
+                           Assert.Equal(Color.Yellow, .SetupUpdateSiteIdentButton.BackColor)
                            ui.Click(.SetupUpdateSiteIdentButton)
                            Assert.Equal("Well 7", .SetupProbeSiteIdentVal.Text)
+                           Assert.Equal(Control.DefaultBackColor, .SetupUpdateSiteIdentButton.BackColor)
                            ' 51 deg 30.4440 min N, 0 deg 7.6680 min W, 12 m.
                            .SetupUserSiteLatDeg.Value = 51
                            .SetupUserSiteLatMin.Value = 30
