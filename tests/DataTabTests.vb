@@ -283,13 +283,19 @@ Public Class DataTabTests
                            ui.Answer("Save", f)
                            ui.Click(ui.Form.BaroExportChartButton)
                        Next
-                       ' No Emf encoder here: the file error, not a crash.
                        ui.Answer("Save", emf)
-                       ui.Answer("OK")
                        ui.Click(ui.Form.BaroExportChartButton)
-                       Assert.StartsWith("An error occurred while trying to create the file.", ui.Messages.Single())
+                       Assert.Empty(ui.Messages)
                    End Sub)
         End Using
+        ' An 88-byte EMR_HEADER whose bounds are the chart's pixels, then the " EMF" signature.
+        Dim header As Byte() = File.ReadAllBytes(emf)
+        Assert.Equal({1, 88, 0, 0, size.Width - 1, size.Height - 1}, Enumerable.Range(0, 6).Select(Function(i) BitConverter.ToInt32(header, i * 4)))
+        Assert.Equal(" EMF", System.Text.Encoding.ASCII.GetString(header, 40, 4))
+        Using image As Image = Image.FromFile(emf)
+            Assert.IsType(Of Imaging.Metafile)(image)
+        End Using
+        File.Delete(emf)
         For Each f As String In files
             Using image As Image = Image.FromFile(f)
                 Assert.Equal(size, image.Size)

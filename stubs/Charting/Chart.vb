@@ -2,6 +2,8 @@
 ' whose Chart throws NotImplementedException in BeginInit, DataBind and SaveImage.
 ' It binds series to a data source and draws each series as a plain line in its chart area, with
 ' the area's frame and Y axis title. There are no axis labels, grid lines, cursors or zooming.
+' Images are saved through GDI+, except Emf, which libgdiplus can neither encode nor record: that
+' is written here as an enhanced metafile holding the same drawing as a bitmap.
 
 Imports System.Collections
 Imports System.Collections.Generic
@@ -9,6 +11,7 @@ Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
+Imports System.IO
 Imports System.Runtime.InteropServices
 
 Namespace System.Windows.Forms.DataVisualization.Charting
@@ -86,21 +89,67 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             End If
         End Function
 
-        ' Draws the chart into a bitmap the size of the chart and saves it. A format that the
-        ' machine's GDI+ has no encoder for (libgdiplus has none for Emf, and would write Png
-        ' instead) throws, as do errors from the encoder; the caller shows its file error.
+        ' Draws the chart into a bitmap the size of the chart and saves it. Errors from the encoder
+        ' or the file throw; the caller shows its file error.
         Public Sub SaveImage(ByVal fileName As String, ByVal format As ChartImageFormat)
-            Dim imageFormat As ImageFormat = ToImageFormat(format)
-            If Array.FindIndex(ImageCodecInfo.GetImageEncoders(), Function(c) c.FormatID = imageFormat.Guid) < 0 Then
-                Throw New ExternalException("No image encoder for " & format.ToString() & " on this machine.")
-            End If
             Using image As New Bitmap(Math.Max(Width, 1), Math.Max(Height, 1))
                 Using g As Graphics = Graphics.FromImage(image)
                     g.Clear(BackColor)
                     DrawChart(g, image.Size)
                 End Using
-                image.Save(fileName, imageFormat)
+                If format = ChartImageFormat.Emf Then
+                    SaveEmf(image, fileName)
+                Else
+                    image.Save(fileName, ToImageFormat(format))
+                End If
             End Using
+        End Sub
+
+        ' Writes the bitmap as an enhanced metafile of three records: EMR_HEADER, one
+        ' EMR_STRETCHDIBITS that draws the bitmap at its own size as a 32-bit bottom-up DIB, and
+        ' EMR_EOF. All values are little-endian Int32s unless written as Short; sizes are at 96 dpi.
+        Private Shared Sub SaveEmf(ByVal image As Bitmap, ByVal fileName As String)
+            Dim w As Integer = image.Width, h As Integer = image.Height
+            Dim bits(w * h * 4 - 1) As Byte
+            Dim data As BitmapData = image.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
+            For row As Integer = 0 To h - 1
+                Marshal.Copy(IntPtr.Add(data.Scan0, row * data.Stride), bits, (h - 1 - row) * w * 4, w * 4)
+            Next
+            image.UnlockBits(data)
+            Dim stretchSize As Integer = 80 + 40 + bits.Length
+            Using out As New BinaryWriter(File.Create(fileName))
+                ' EMR_HEADER: type, size, bounds in pixels, frame in 0.01 mm, " EMF", version, file
+                ' size, record count, handles, reserved, no description or palette, then a 96 dpi
+                ' reference device: 960 pixels in 254 mm each way.
+                out.Write(1) : out.Write(88)
+                WriteRect(out, w - 1, h - 1)
+                WriteRect(out, w * 2540 \ 96 - 1, h * 2540 \ 96 - 1)
+                out.Write(&H464D4520) : out.Write(&H10000) : out.Write(88 + stretchSize + 20) : out.Write(3)
+                out.Write(CShort(1)) : out.Write(CShort(0))
+                out.Write(0) : out.Write(0) : out.Write(0)
+                out.Write(960) : out.Write(960) : out.Write(254) : out.Write(254)
+                ' EMR_STRETCHDIBITS: type, size, bounds, destination corner, source rectangle, offsets
+                ' and sizes of the bitmap header and bits, DIB_RGB_COLORS, SRCCOPY, destination size.
+                out.Write(81) : out.Write(stretchSize)
+                WriteRect(out, w - 1, h - 1)
+                out.Write(0) : out.Write(0)
+                out.Write(0) : out.Write(0) : out.Write(w) : out.Write(h)
+                out.Write(80) : out.Write(40) : out.Write(120) : out.Write(bits.Length)
+                out.Write(0) : out.Write(&HCC0020)
+                out.Write(w) : out.Write(h)
+                ' BITMAPINFOHEADER: size, width, height, planes, bits per pixel, BI_RGB, image size,
+                ' 3780 pixels per metre each way, no colour table.
+                out.Write(40) : out.Write(w) : out.Write(h) : out.Write(CShort(1)) : out.Write(CShort(32))
+                out.Write(0) : out.Write(bits.Length) : out.Write(3780) : out.Write(3780) : out.Write(0) : out.Write(0)
+                out.Write(bits)
+                ' EMR_EOF: type, size, no palette, offset to where one would be, size again.
+                out.Write(14) : out.Write(20) : out.Write(0) : out.Write(16) : out.Write(20)
+            End Using
+        End Sub
+
+        ' A RECTL from (0, 0) to (right, bottom), both corners included.
+        Private Shared Sub WriteRect(ByVal out As BinaryWriter, ByVal right As Integer, ByVal bottom As Integer)
+            out.Write(0) : out.Write(0) : out.Write(right) : out.Write(bottom)
         End Sub
 
         Private Shared Function ToImageFormat(ByVal format As ChartImageFormat) As ImageFormat
@@ -113,8 +162,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Return ImageFormat.Gif
                 Case ChartImageFormat.Tiff
                     Return ImageFormat.Tiff
-                Case ChartImageFormat.Emf
-                    Return ImageFormat.Emf
                 Case Else
                     Return ImageFormat.Png
             End Select
