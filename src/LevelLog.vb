@@ -5,7 +5,7 @@ Public Class LevelLog
     Public BaroCorrType As BaroCorr
     Public BaroOffset As Double
     Public DensityCorrType As DensityCorr
-    Public Conductivity As Double ' uncorrected temperature uS/cm
+    Public Conductivity As Double ' uncorrected temperature mS/cm
     Public ECCorr As Double  ' corrected temperature uS/cm
     Public Salinity As Double
     Public LevelOffset As Double

@@ -9,14 +9,10 @@ Partial Public Class MainForm
 
   ' Finish a log upload: close the port, restore the UI and show the uploaded data.
   Private Sub GetLogWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles GetLogWorker.RunWorkerCompleted
-    If e.Error IsNot Nothing Then
-      ' Rethrowing skips everything below, so the port is not closed and the UI is not restored.
-      Throw e.Error
-    End If
     ProbeIsBaro = False
     SerPort.Close()
     ' CInt of a missing result is 0, so a worker that sets no result counts as success.
-    If CInt(e.Result) <> 0 Then
+    If e.Error Is Nothing AndAlso CInt(e.Result) <> 0 Then
       MessageBox.Show(CommsErrMsg, "Communication Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End If
     UploadProgressText.Visible = False
@@ -43,6 +39,10 @@ Partial Public Class MainForm
     ' Applying levels needs at least one water log entry.
     If WaterLog.Entries.Count <> 0 Then
       LevelApplyButton.Enabled = True
+    End If
+    ' A worker's error is rethrown only once the port is closed and the UI restored.
+    If e.Error IsNot Nothing Then
+      Throw e.Error
     End If
   End Sub
 
@@ -483,8 +483,8 @@ Partial Public Class MainForm
     ' Perform EC calibration if all is well.
     If EC_trend = 0 And _
        Temp_trend = 0 And _
-       ProbeEC > 10 And ProbeEC < 99999 And _
-       ProbeTemp > 5 And ProbeTemp < 40 Then
+       ProbeEC >= 10 And ProbeEC <= 99999 And _
+       ProbeTemp >= 5 And ProbeTemp <= 40 Then
       ans = MessageBox.Show(CalECWarnMsg, "Calibrate EC", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
       If ans = Windows.Forms.DialogResult.Cancel Then Exit Sub
       '

@@ -252,7 +252,15 @@ CommsError:
     SetupTabShowProbeStatus()
     ' Display EC values 
     If EC_cal_flag = 1 And ProbeIsEC Then
-      SetupTabShowECCal()
+      Try
+        SetupTabShowECCal()
+      Catch ex As InvalidOperationException
+        GoTo CommsError
+      Catch ex As TimeoutException
+        GoTo CommsError
+      Catch ex As LeveLineComms.InvalRespException
+        GoTo CommsError
+      End Try
     End If
     ' If the start stop log button was enabled and does not match the logging status (which means logging
     ' must have started or stopped) then re-label and re-enable it and start the delay timer before it can be re-used.

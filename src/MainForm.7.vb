@@ -264,7 +264,7 @@ CommsError:
         If OpenDialog.ShowDialog = DialogResult.Cancel Then Return Nothing
 
         Using LogFileStream As Stream = OpenDialog.OpenFile
-            Dim LogFormatter As New Binary.BinaryFormatter
+            Dim LogFormatter As New Binary.BinaryFormatter With {.Binder = New PressLogBinder()}
 
             Dim SaveCursor As Cursor = Cursor
             Cursor = Cursors.WaitCursor
@@ -323,7 +323,7 @@ InvalBaroFile:
 
             logFormatter.Serialize(logFileStream, "LeveLineB")
             logFormatter.Serialize(logFileStream, saveLog)
-        Catch opErr As IO.IOException
+        Catch opErr As Exception When TypeOf opErr Is IO.IOException OrElse TypeOf opErr Is UnauthorizedAccessException
             MessageBox.Show(FileOutputErrMsg, "Save Data File", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Finally

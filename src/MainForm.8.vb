@@ -26,7 +26,7 @@ Partial Public Class MainForm
 
         Dim file As Stream = OpenDialog.OpenFile()
         Try
-            Dim formatter As New BinaryFormatter()
+            Dim formatter As New BinaryFormatter() With {.Binder = New PressLogBinder()}
 
             Dim previousCursor As Cursor = Me.Cursor
             Me.Cursor = Cursors.WaitCursor
@@ -90,7 +90,7 @@ Partial Public Class MainForm
             Dim formatter As New BinaryFormatter()
             formatter.Serialize(file, "LeveLineW")
             formatter.Serialize(file, data)
-        Catch ex As IOException
+        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
             MessageBox.Show(FileOutputErrMsg, "Save Data File", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Finally
@@ -557,7 +557,7 @@ Partial Public Class MainForm
                     .Write(vbCrLf)
                 Next
             End With
-        Catch ex As IOException
+        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
             MessageBox.Show(FileOutputErrMsg, "Export Spreadsheet File", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         Finally

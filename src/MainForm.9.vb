@@ -146,7 +146,7 @@ Partial Public Class MainForm
                 "  <Document>" & vbCrLf & _
                 "    <name>LeveLine Data</name>" & vbCrLf & _
                 "    <open>1</open>" & vbCrLf & _
-                "    <description>File " & SaveDialog.FileName & "</description>" & vbCrLf & _
+                "    <description>File " & Security.SecurityElement.Escape(SaveDialog.FileName) & "</description>" & vbCrLf & _
                 "    <Style id=""pushpin"">" & vbCrLf & _
                 "      <IconStyle>" & vbCrLf & _
                 "        <Icon>" & vbCrLf & _
@@ -158,7 +158,7 @@ Partial Public Class MainForm
                 "      <name>LeveLine Data</name>" & vbCrLf & _
                 "      <visibility>1</visibility>" & vbCrLf & _
                 "      <Placemark>" & vbCrLf & _
-                "        <name>" & site.Ident & "</name>" & vbCrLf & _
+                "        <name>" & Security.SecurityElement.Escape(site.Ident) & "</name>" & vbCrLf & _
                 "        <visibility>1</visibility>" & vbCrLf & _
                 "        <description><![CDATA[<b>Log start:</b> " & startDateCell & " at " & startTimeCell & "<br>" & _
                              "<b>Log stop:</b> " & stopDateCell & " at " & stopTimeCell & "<br><br>" & _
@@ -181,8 +181,8 @@ Partial Public Class MainForm
                 "    </Folder>" & vbCrLf & _
                 "  </Document>" & vbCrLf & _
                 "</kml>" & vbCrLf)
-        Catch ex As IOException
-            ' Only IOException is reported. Any other exception from opening or writing the file
+        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
+            ' Only these two are reported. Any other exception from opening or writing the file
             ' reaches the caller.
             MessageBox.Show(FileOutputErrMsg, "Export Google Earth File", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -372,7 +372,7 @@ Partial Public Class MainForm
                 "  <Document>" & vbCrLf & _
                 "    <name>LeveLine CTD Data</name>" & vbCrLf & _
                 "    <open>1</open>" & vbCrLf & _
-                "    <description>File " & SaveDialog.FileName & "</description>" & vbCrLf & _
+                "    <description>File " & Security.SecurityElement.Escape(SaveDialog.FileName) & "</description>" & vbCrLf & _
                 "    <Style id=""pushpin"">" & vbCrLf & _
                 "      <IconStyle>" & vbCrLf & _
                 "        <Icon>" & vbCrLf & _
@@ -384,7 +384,7 @@ Partial Public Class MainForm
                 "      <name>LeveLine Data</name>" & vbCrLf & _
                 "      <visibility>1</visibility>" & vbCrLf & _
                 "      <Placemark>" & vbCrLf & _
-                "        <name>" & site.Ident & "</name>" & vbCrLf & _
+                "        <name>" & Security.SecurityElement.Escape(site.Ident) & "</name>" & vbCrLf & _
                 "        <visibility>1</visibility>" & vbCrLf & _
                 "        <description><![CDATA[<b>Log start:</b> " & startDateCell & " at " & startTimeCell & "<br>" & _
                              "<b>Log stop:</b> " & stopDateCell & " at " & stopTimeCell & "<br><br>" & _
@@ -418,7 +418,7 @@ Partial Public Class MainForm
                 "  </Document>" & vbCrLf & _
                 "</kml>" & vbCrLf)
 
-        Catch ex As IOException
+        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
             MessageBox.Show(FileOutputErrMsg, "Export Google Earth File", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             'Close the file
@@ -457,9 +457,9 @@ Partial Public Class MainForm
         ' extension
         Dim chartFormat As ChartImageFormat
 
-        ' The match is case-sensitive, so ".PNG", or any extension not listed, leaves chartFormat
+        ' The match ignores case, so ".PNG" is a PNG; any extension not listed leaves chartFormat
         ' at its enum default.
-        Select Case Path.GetExtension(SaveDialog.FileName)
+        Select Case Path.GetExtension(SaveDialog.FileName).ToLowerInvariant()
             Case ".png"
                 chartFormat = ChartImageFormat.Png
             Case ".jpg"

@@ -122,8 +122,8 @@ Public Class OSGB
 
         Dim c3 As Double = nu2 - Math.Pow(tan_phi, 2)
         Dim c4 As Double = 9 * nu2 - 4 - Math.Pow(tan_phi, 2)
-        Dim c5 As Double = 5 - 18 * Math.Pow(tan_phi, 6) + 14 * nu2 - 14 - 58 * Math.Pow(tan_phi, 2) * (nu2 - 1)
-        Dim c6 As Double = 61 - 58 * Math.Pow(tan_phi, 6)
+        Dim c5 As Double = 5 - 18 * Math.Pow(tan_phi, 2) + Math.Pow(tan_phi, 4) + 14 * nu2 - 14 - 58 * Math.Pow(tan_phi, 2) * (nu2 - 1)
+        Dim c6 As Double = 61 - 58 * Math.Pow(tan_phi, 2) + Math.Pow(tan_phi, 4)
 
         Dim x As Double = nu * (lambda * cos_phi + Math.Pow(lambda, 3) * Math.Pow(cos_phi, 3) * c3 / 6 + Math.Pow(lambda, 5) * Math.Pow(cos_phi, 5) * c5 / 120)
         Dim y As Double = m + Math.Pow(lambda, 2) * nu * Math.Pow(cos_phi, 2) * tan_phi / 2 + Math.Pow(lambda, 4) * nu * Math.Pow(cos_phi, 4) * tan_phi * c4 / 24 + Math.Pow(lambda, 6) * nu * Math.Pow(cos_phi, 6) * tan_phi * c6 / 720

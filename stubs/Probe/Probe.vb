@@ -24,6 +24,7 @@ Public Class Probe
 
     ' State changed by commands.
     Public InPcMode As Boolean
+    Public Unanswered As String = ""            ' PC command letters that get no reply
     Private ClockOffset As TimeSpan             ' probe clock minus the machine's clock
     Private SiteIdent, SiteLat, SiteLon, SiteAlt As String
     Private LogInterval As Integer              ' tenths of a second
@@ -142,6 +143,7 @@ Public Class Probe
         If Checksum(frame, 1, n - 4) <> given Then Return Nothing
 
         Dim letter As Char = ChrW(frame(1))
+        If Unanswered.IndexOf(letter) >= 0 Then Return Nothing
         Dim args As String = Latin1.GetString(frame, 2, n - 5)
         Select Case letter
             Case "R"c : If args = "" Then Return Reply(letter, SerialNr & Indicator & Firmware)

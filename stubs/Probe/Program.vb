@@ -38,6 +38,7 @@ Options:
   --press-cal=DDMMYY   pressure calibration date, 000000 for not calibrated (default 010124)
   --temp-cal=DDMMYY    temperature calibration date, likewise (default 010124)
   --model=XXXXXX       6-character model in the SDI-12 identification (default LVLINE)
+  --unanswered=LETTERS PC commands left unanswered, as by a link that drops, e.g. f
   --trace              log each command and reply on standard error"
 
     Private Trace As Boolean
@@ -65,6 +66,7 @@ Options:
         Dim batteryTenths As Integer = 875
         Dim pressCal As String = "010124", tempCal As String = "010124"
         Dim model As String = "LVLINE"
+        Dim unanswered As String = ""
 
         For Each arg As String In args
             Dim value As String = arg.Substring(arg.IndexOf("="c) + 1)
@@ -87,6 +89,8 @@ Options:
             ElseIf arg.StartsWith("--model=") Then
                 If value.Length <> 6 Then Throw New ArgumentException("--model needs 6 characters")
                 model = value
+            ElseIf arg.StartsWith("--unanswered=") Then
+                unanswered = value
             ElseIf arg.StartsWith("--") Then
                 Throw New ArgumentException("unknown option " & arg)
             Else
@@ -102,7 +106,7 @@ Options:
         Dim hasEC As Boolean
         Dim readings As List(Of LogRecord) = LogRecord.LoadCsv(positional(4), hasEC)
         Return New Probe(positional(0), positional(1)(0), positional(2), positional(3), model,
-                         pressCal, tempCal, batteryTenths, readings, hasEC, pcMode)
+                         pressCal, tempCal, batteryTenths, readings, hasEC, pcMode) With {.Unanswered = unanswered}
     End Function
 
     Private Function IsDigits(s As String, length As Integer) As Boolean
