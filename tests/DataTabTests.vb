@@ -11,7 +11,7 @@ Public Class DataTabTests
     Private Shared ReadOnly Baro As String = String.Concat(Enumerable.Range(0, 10).Select(
         Function(i) String.Format("2026-12-01 {0:00}:{1:00}:00,{2}.00,{3:0.00}", 10 + i \ 4, (i Mod 4) * 15, 1000 + i, 10 + i / 10) & vbLf))
     ' Enough readings for an upload to be stopped halfway.
-    Private Shared ReadOnly Many As String = String.Concat(Enumerable.Range(0, 4000).Select(
+    Private Shared ReadOnly Many As String = String.Concat(Enumerable.Range(0, 40000).Select(
         Function(i) New DateTime(2026, 12, 1).AddSeconds(i).ToString("yyyy-MM-dd HH:mm:ss") & ",1000.00,10.00" & vbLf))
     Private Const EC As String = "2026-12-01 10:00:00,1098.07,25.00,53087" & vbLf & "2026-12-01 10:00:10.5,1099.00,15.00,1000,E" & vbLf
 
@@ -101,7 +101,7 @@ Public Class DataTabTests
                    probe.Dispose()
                    ui.WaitFor(Function() ui.Form.SetupConnectButton.Enabled)
                    Assert.Equal("An error occurred while trying to communicate with the Meter/Probe.", ui.Messages.Single())
-                   Assert.InRange(ui.Form.BaroDataGrid.Rows.Count, 0, 3999)
+                   Assert.InRange(ui.Form.BaroDataGrid.Rows.Count, 0, 39999)
                End Sub)
     End Sub
 
@@ -114,7 +114,7 @@ Public Class DataTabTests
                        ui.Click(ui.Form.BaroUploadAbortButton)
                        ui.WaitFor(Function() ui.Form.SetupConnectButton.Enabled)
                        Assert.Equal({"Are you sure you want to abort the data upload?"}, ui.Messages)
-                       Assert.InRange(ui.Form.BaroDataGrid.Rows.Count, 0, 3999)
+                       Assert.InRange(ui.Form.BaroDataGrid.Rows.Count, 0, 39999)
                        Assert.Equal(ui.Form.BaroDataGrid.Rows.Count, ui.Form.BaroDataChart.Series(1).Points.Count)
                    End Sub)
         End Using
@@ -163,11 +163,31 @@ Public Class DataTabTests
         IO.File.Delete(file)
     End Sub
 
+    ''' <summary>A type that no data file holds; it counts the times a file brings it back.</summary>
+    <Serializable>
+    Public Class Foreign
+        Public Shared Restored As Integer
+
+        <Runtime.Serialization.OnDeserialized>
+        Private Sub Count(context As Runtime.Serialization.StreamingContext)
+            Restored += 1
+        End Sub
+    End Class
+
     <Fact>
     Public Sub OpenRefusesAFileOfTheOtherKind()
         Dim water As String = TempFile(".llw")
         Dim other As String = TempFile(".llb")
         File.WriteAllText(other, "time,pressure")
+        ' Files that name their kind but hold another type are refused before it is made.
+        Dim foreignFiles As String() = {TempFile(".llb"), TempFile(".llw")}
+        For i As Integer = 0 To 1
+            Using stream As Stream = File.Create(foreignFiles(i))
+                Dim formatter As New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+                formatter.Serialize(stream, {"LeveLineB", "LeveLineW"}(i))
+                formatter.Serialize(stream, New Foreign())
+            End Using
+        Next
         Using probe As New ProbeStandIn("12345670", "G003", Baro)
             Ui.Run(Sub(ui)
                        Upload(ui, ui.Form.WaterDataUploadButton)
@@ -179,14 +199,24 @@ Public Class DataTabTests
                        ui.Answer("Open", other)
                        ui.Answer("OK")
                        ui.Click(ui.Form.WaterOpenFileButton)
+                       ui.Answer("Open", foreignFiles(0))
+                       ui.Answer("OK")
+                       ui.Click(ui.Form.BaroOpenFileButton)
+                       ui.Answer("Open", foreignFiles(1))
+                       ui.Answer("OK")
+                       ui.Click(ui.Form.WaterOpenFileButton)
                        Assert.Equal({"The selected file does not contain valid baro data.",
+                                     "The selected file does not contain valid water level data.",
+                                     "The selected file does not contain valid baro data.",
                                      "The selected file does not contain valid water level data."}, ui.Messages)
+                       Assert.Equal(0, Foreign.Restored)
                        Assert.Equal(0, ui.Form.BaroDataGrid.Rows.Count)
                        Assert.Equal(10, ui.Form.WaterDataGrid.Rows.Count)
                    End Sub)
         End Using
-        File.Delete(water)
-        File.Delete(other)
+        For Each f As String In {water, other}.Concat(foreignFiles)
+            File.Delete(f)
+        Next
     End Sub
 
     <Fact>
@@ -236,6 +266,12 @@ Public Class DataTabTests
                        Upload(ui, ui.Form.WaterDataUploadButton)
                        ui.Answer("Save", kml)
                        ui.Click(ui.Form.WaterExportGoogleButton)
+                       ' A folder that may not be written gives the file error, and the cursor comes back.
+                       ui.Answer("Save", "/sys/levelink.kml")
+                       ui.Answer("OK")
+                       ui.Click(ui.Form.WaterExportGoogleButton)
+                       Assert.StartsWith("An error occurred while trying to create the file.", ui.Messages.Last())
+                       Assert.Equal(Cursors.Default, ui.Form.Cursor)
                    End Sub)
         End Using
         Dim text As String = File.ReadAllText(kml)
@@ -248,10 +284,12 @@ Public Class DataTabTests
 
     <Fact>
     Public Sub ExportGoogleEarthOfBaroDataGivesPressureAndTemperature()
-        Dim kml As String = TempFile(".kml")
+        Dim kml As String = TempFile(" & <1>.kml")
         Using probe As New ProbeStandIn("10000010", "A001", Baro)
             Ui.Run(Sub(ui)
                        ui.Click(ui.Form.SetupConnectButton)
+                       ui.Form.SetupUserSiteIdentVal.Text = "Weir & Mill <2>"
+                       ui.Click(ui.Form.SetupUpdateSiteIdentButton)
                        ui.Form.SetupUserSiteLatHemi.SelectedItem = "S"
                        ui.Form.SetupUserSiteLatDeg.Value = 45
                        ui.Form.SetupUserSiteLonDeg.Value = 170
@@ -267,6 +305,11 @@ Public Class DataTabTests
         ' Ten readings from 1000 to 1009 mbar and 10.0 to 10.9 C.
         Assert.Contains("<b>Min:</b> 1000.0 mbar on 12/01/2026 at 10:00:00.0<br><b>Range:</b> 9.0 mbar<br><b>Avg:</b> 1004.5 mbar", text)
         Assert.Contains("<b>Max:</b> 10.90 °C on 12/01/2026 at 12:15:00.0", text)
+        ' The file name and the site ident stay text in the XML.
+        Dim document As Xml.Linq.XDocument = Xml.Linq.XDocument.Parse(text)
+        Dim kmlName As Xml.Linq.XNamespace = "http://www.opengis.net/kml/2.2"
+        Assert.Equal("File " & kml, document.Root.Element(kmlName + "Document").Element(kmlName + "description").Value)
+        Assert.Equal("Weir & Mill <2>", document.Descendants(kmlName + "Placemark").Single().Element(kmlName + "name").Value)
         File.Delete(kml)
     End Sub
 

@@ -8,6 +8,13 @@ Public Class GridReferenceTests
     End Sub
 
     <Fact>
+    Public Sub OSGBKeepsItsMetresFarFromTheCentralMeridian()
+        ' 57.800015 N 7.5386833 W, 5.5 degrees west of 2 W, lies at easting 70995.2 m and northing
+        ' 892500.1 m of the grid's transverse Mercator projection.
+        Assert.Equal("NF 709 925", OSGB.LatLonToOSGB(34680009, -4523210))
+    End Sub
+
+    <Fact>
     Public Sub UTMIsInvalidWithoutPositionOrOutsideItsLatitudes()
         Assert.Equal("--- ------ -------", UTM.LatLonToUTM(Nothing, 0))
         Assert.Equal("--- ------ -------", UTM.LatLonToUTM(85 * 600000, 0))

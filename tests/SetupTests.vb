@@ -306,7 +306,7 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub CalibrateECRefusesReadingsOutOfRange()
+    Public Sub CalibrateECRefusesReadingsOutOfRangeAndTakesItsEdge()
         Using probe As New ProbeStandIn("20000071", "A010", "2026-12-01 10:00:00,1100.00,2.00,1400" & vbLf)
             Ui.Run(Sub(ui)
                        Connect(ui)
@@ -314,6 +314,31 @@ Public Class SetupTests
                        ui.Answer("OK")
                        ui.Click(ui.Form.SetupCalECButton)
                        Assert.StartsWith("Temperature must be between 5C and 40C", ui.Messages.Single())
+                   End Sub)
+        End Using
+        Using probe As New ProbeStandIn("20000071", "A010", "2026-12-01 10:00:00,1100.00,40.00,1400" & vbLf)
+            Ui.Run(Sub(ui)
+                       Connect(ui)
+                       WaitForSteadyTrend(ui)
+                       ui.Answer("OK")
+                       ui.Answer("OK")
+                       ui.Click(ui.Form.SetupCalECButton)
+                       Assert.StartsWith("Are you sure you want to calibrate EC?", ui.Messages.First())
+                       ui.WaitFor(Function() ui.Form.SetupLastECCalVal.Text = DateTime.Now.ToShortDateString())
+                   End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CalibrationReportThatNeverComesDisconnectsWithACommsError()
+        Using probe As New ProbeStandIn("20000071", "A010", Steady, "--unanswered=f")
+            Ui.Run(Sub(ui)
+                       ui.Answer("OK")
+                       ui.Click(ui.Form.SetupConnectButton)
+                       ui.WaitFor(Function() ui.Messages.Count > 0)
+                       Assert.Equal("An error occurred while trying to communicate with the Meter/Probe.", ui.Messages.Single())
+                       Assert.False(ui.Form.SerPort.IsOpen)
+                       Assert.True(ui.Form.SetupConnectButton.Enabled)
                    End Sub)
         End Using
     End Sub
