@@ -1,6 +1,4 @@
-Imports System.Xml
 Imports System.Xml.Serialization
-
 
 ''' <summary>
 ''' XmlSerializer reads this as a &lt;Formats&gt; root. Each list sits in its own wrapper

@@ -1,7 +1,5 @@
-Imports System.Math
 Imports System.IO.Ports
 Imports System.Text
-Imports System.Runtime.InteropServices
 
 ''' <summary>
 ''' Wraps one SerialPort for both the SDI-12 and the PC protocol. Cmd, Resp and the stopwatch

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Management
-Imports System.ComponentModel
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports LeveLink.Units
 

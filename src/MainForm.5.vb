@@ -1,6 +1,3 @@
-Imports System.IO.Ports
-Imports System.Threading
-
 Partial Public Class MainForm
   Inherits System.Windows.Forms.Form
 

@@ -1,10 +1,3 @@
-Imports LeveLink.LeveLinkProbes.CableLengthProbe
-Imports System.Threading.Thread
-Imports LeveLinkProbes.CableLengthProbe
-Imports LeveLinkProbes.TextViewers
-Imports LeveLinkProbes.GraphViewer
-
-
 Partial Public Class MainForm
     Inherits Form
 

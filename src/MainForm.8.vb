@@ -1,9 +1,6 @@
 Imports System.IO
-Imports System.IO.Ports
 Imports System.Runtime.Serialization
 Imports System.Runtime.Serialization.Formatters.Binary
-Imports System.Windows.Forms
-Imports System.Management
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 

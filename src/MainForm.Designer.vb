@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 Partial Class MainForm
     Inherits System.Windows.Forms.Form
 

@@ -1,9 +1,3 @@
-Imports System.IO
-Imports System.IO.Ports
-Imports System.ComponentModel
-Imports System.Threading
-
-
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,3 @@
-Imports System.Management
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' Converts lat/lon to national grid references of the form "XX eee nnn", or Inval when that is not
 ''' possible.

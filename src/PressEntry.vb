@@ -1,5 +1,3 @@
-Imports Microsoft.VisualBasic.DateAndTime
-
 <Serializable()> _
 Public Class PressEntry
 
