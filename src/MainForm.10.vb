@@ -49,8 +49,8 @@ Partial Public Class MainForm
   ' Verify that the probe is a LeveLine on the right COM port.
   Private Function DetectProbe() As Boolean
     '
-    Dim Detected, MeterSerial As Boolean
-    Dim dummy As Char
+    Dim Detected, PcProtocolActive As Boolean
+    Dim ProbeMeterInd As Char
     '
     Dim ComNr As String
     For Each ComNr In GetUSBSerialPorts()
@@ -71,15 +71,15 @@ Partial Public Class MainForm
         LeveLine.SetSdi12Params()
         ' A TimeoutException here means no SDI-12 answer and leads to the PC protocol test. Any
         ' other exception skips the port without trying the PC protocol.
-        LeveLine.Sdi12SendIdent(ProbeSerNr, dummy, ProbeFwVer)
+        LeveLine.Sdi12SendIdent(ProbeSerNr, ProbeMeterInd, ProbeFwVer)
       Catch TimExc As TimeoutException
         ' This port did not respond to SDI-12 communication.
         ' Now test for a probe with PC interface.
         Try
           LeveLine.SetPcParams() ' <<== May raise non-trappable IO error: by design, can't do anything about it
-          LeveLine.PcGetSerialNr(ProbeSerNr, dummy, ProbeFwVer)
+          LeveLine.PcGetSerialNr(ProbeSerNr, ProbeMeterInd, ProbeFwVer)
           ' Marks the PC protocol as already active, so the SDI-12 switch below is skipped.
-          MeterSerial = True
+          PcProtocolActive = True
         Catch
           ' This port did not respond to Pc interface communication either.
           ' Probably a different serial instrument.
@@ -103,7 +103,7 @@ Partial Public Class MainForm
     '
     ' Now that we know it's LeveLine probe:
     ' switch a probe that answered over SDI-12 to the PC protocol.
-    If Not MeterSerial Then
+    If Not PcProtocolActive Then
       Try
         ' The switch command goes out while the port still has SDI-12 settings; only then are the
         ' PC settings applied.
@@ -117,7 +117,7 @@ Partial Public Class MainForm
     End If
     '
     ' Determine the probe type from the identification.
-    MeterDetected = (dummy <> "0"c)
+    MeterDetected = (ProbeMeterInd <> "0"c)
     ' Both flags need a serial number of at least eight characters and cannot both be true. A
     ' probe with a nonzero eighth character and a first character below "1" gets neither flag.
     ProbeIsEC = (ProbeSerNr.Chars(7) <> "0"c) And (((ProbeSerNr.Chars(4) >= "7"c) Or (ProbeSerNr.Chars(0) > "1"c)))
@@ -182,21 +182,21 @@ Partial Public Class MainForm
       Exit Sub
     End If
     '
-    ' Convert valid LatLon entries to nicodeg and ellipsoidal altitude in mm.
-    Dim LatNicodeg As Integer? = CInt(SetupUserSiteLatDeg.Value) * 600000 _
+    ' Convert valid LatLon entries to 1/10000 minutes and altitude in metres.
+    Dim UserLat As Integer? = CInt(SetupUserSiteLatDeg.Value) * 600000 _
                                + CInt(SetupUserSiteLatMin.Value) * 10000 _
                                + CInt(SetupUserSiteLatFracMin.Value)
     ' One degree is 600000 units and one minute is 10000. So 52° 21' with fraction entry 5000
     ' gives 31415000. Any selection other than "S" leaves the value positive.
-    If CStr(SetupUserSiteLatHemi.SelectedItem) = "S" Then LatNicodeg = -LatNicodeg
+    If CStr(SetupUserSiteLatHemi.SelectedItem) = "S" Then UserLat = -UserLat
 
-    Dim LonNicodeg As Integer? = CInt(SetupUserSiteLonDeg.Value) * 600000 _
+    Dim UserLon As Integer? = CInt(SetupUserSiteLonDeg.Value) * 600000 _
                                + CInt(SetupUserSiteLonMin.Value) * 10000 _
                                + CInt(SetupUserSiteLonFracMin.Value)
-    If CStr(SetupUserSiteLonHemi.SelectedItem) = "W" Then LonNicodeg = -LonNicodeg
+    If CStr(SetupUserSiteLonHemi.SelectedItem) = "W" Then UserLon = -UserLon
 
-    Dim AltMm As Integer? = CInt(SetupUserSiteAltVal.Value)
-    LeveLine.PcSetSitePos(LatNicodeg, LonNicodeg, AltMm)
+    Dim UserAlt As Integer? = CInt(SetupUserSiteAltVal.Value)
+    LeveLine.PcSetSitePos(UserLat, UserLon, UserAlt)
   End Sub
 
   ' Retrieve the logging settings for the given LeveLine probe from the PC form.
@@ -303,25 +303,25 @@ Partial Public Class MainForm
   Private Function GetLogEntry(ByVal entryNr As Integer) As PressEntry
     '
     ' Get data for a single log entry.
-    Dim LogIsMeasure As Boolean, LogTime As DateTime, LogPress, LogTemp, LogSal As Double, LogEvent As Boolean
+    Dim LogIsMeasure As Boolean, LogTime As DateTime, LogTemp, LogPress, LogEC As Double, LogEvent As Boolean
     ' A detected meter always uses the EC entry format, whatever ProbeIsEC says. Probes without a
-    ' meter and without EC leave salinity at 0.
+    ' meter and without EC leave EC at 0.
     If Not (MeterDetected) Then
       'only press, temp and event 
       If Not (ProbeIsEC) Then
-        LeveLine.PcGetLogEntry(entryNr, LogIsMeasure, LogTime, LogPress, LogTemp, LogEvent)
+        LeveLine.PcGetLogEntry(entryNr, LogIsMeasure, LogTime, LogTemp, LogPress, LogEvent)
       End If
-      'press, temp, sal and event
+      'press, temp, EC and event
       If ProbeIsEC Then
-        LeveLine.PcGetECLogEntry(entryNr, LogIsMeasure, LogTime, LogPress, LogTemp, LogEvent, LogSal)
+        LeveLine.PcGetECLogEntry(entryNr, LogIsMeasure, LogTime, LogTemp, LogPress, LogEvent, LogEC)
       End If
     End If
-    If MeterDetected Then 'press, temp, sal and event
-      LeveLine.PcGetECLogEntry(entryNr, LogIsMeasure, LogTime, LogPress, LogTemp, LogEvent, LogSal)
+    If MeterDetected Then 'press, temp, EC and event
+      LeveLine.PcGetECLogEntry(entryNr, LogIsMeasure, LogTime, LogTemp, LogPress, LogEvent, LogEC)
     End If
     '
     ' Return the log entry.
-    Return New PressEntry(LogTime, LogPress, LogTemp, LogEvent, LogSal)
+    Return New PressEntry(LogTime, LogTemp, LogPress, LogEvent, LogEC)
   End Function
 
   ' Retrieve a block of log entries from a LeveLine probe.
@@ -333,19 +333,19 @@ Partial Public Class MainForm
     ' Get the next 8 (modulo 4096) entries as a block.
     ' We generally get less because we only want and get actual measurements.
     ' The array dimensions are one higher than the number of entries retrieved at once.
-    Dim LogMeasures(8) As Boolean, LogTimes(8) As DateTime, LogPresses(8), LogTemps(8) As Double, LogEvents(8) As Boolean, _
-    LogSalts(8) As Double
+    Dim LogMeasures(8) As Boolean, LogTimes(8) As DateTime, LogTemps(8), LogPresses(8) As Double, LogEvents(8) As Boolean, _
+    LogECs(8) As Double
     '
     If Not MeterDetected Then
-      If Not ProbeIsEC Then LeveLine.PcGetLogEntries(entryNr, LogMeasures, LogTimes, LogPresses, LogTemps, LogEvents)
-      If ProbeIsEC Then LeveLine.PcGetECLogEntries(entryNr, LogMeasures, LogTimes, LogPresses, LogTemps, LogEvents, LogSalts)
+      If Not ProbeIsEC Then LeveLine.PcGetLogEntries(entryNr, LogMeasures, LogTimes, LogTemps, LogPresses, LogEvents)
+      If ProbeIsEC Then LeveLine.PcGetECLogEntries(entryNr, LogMeasures, LogTimes, LogTemps, LogPresses, LogEvents, LogECs)
     End If
-    If MeterDetected Then LeveLine.PcGetECLogEntries(entryNr, LogMeasures, LogTimes, LogPresses, LogTemps, LogEvents, LogSalts)
+    If MeterDetected Then LeveLine.PcGetECLogEntries(entryNr, LogMeasures, LogTimes, LogTemps, LogPresses, LogEvents, LogECs)
 
     For i As Integer = 0 To 7
       ' Entries not flagged as measurements are dropped, so a block yields 0 to 8 entries. Only
       ' indices 0 to 7 are read.
-      If LogMeasures(i) Then LogEntries.Add(New PressEntry(LogTimes(i), LogPresses(i), LogTemps(i), LogEvents(i), LogSalts(i)))
+      If LogMeasures(i) Then LogEntries.Add(New PressEntry(LogTimes(i), LogTemps(i), LogPresses(i), LogEvents(i), LogECs(i)))
     Next i
     Return LogEntries
   End Function
@@ -364,10 +364,10 @@ Partial Public Class MainForm
       ' Add the port found to the list.
       ' Port name is of the form "USB Serial Port (COMxx)" for registered USB ports;
       ' return the pure port number in the list for efficiency.
-      Dim pp As String = usb("Name").ToString()
+      Dim deviceName As String = usb("Name").ToString()
       ' "USB Serial Port (" is 17 characters, so "USB Serial Port (COM7)" yields "COM7", the form
       ' SerialPort.PortName takes.
-      If pp.StartsWith("USB Serial Port (") Then ComNrs.Add(pp.Substring(17, pp.LastIndexOf(")"c) - 17))
+      If deviceName.StartsWith("USB Serial Port (") Then ComNrs.Add(deviceName.Substring(17, deviceName.LastIndexOf(")"c) - 17))
     Next
     '
     ' Return the list.
@@ -443,7 +443,7 @@ Partial Public Class MainForm
 
   End Sub
 
-  Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles SetupLastECCalVal.TextChanged
+  Private Sub SetupLastECCalVal_TextChanged(sender As Object, e As EventArgs) Handles SetupLastECCalVal.TextChanged
 
   End Sub
 

@@ -163,17 +163,17 @@ Partial Public Class MainForm
         SetupProbePressUnits.Text = GetPressUnitsLabel()
 
         ' Create pressure axis labels for datagrid and chart.
-        Dim LevelAxisLabel = "Pressure (" & GetPressUnitsLabel() & ")"
+        Dim PressAxisLabel = "Pressure (" & GetPressUnitsLabel() & ")"
 
         ' Change the header for the pressure column for the Baro data tab DataGridView.
-        BaroPressColumn.HeaderText = LevelAxisLabel
+        BaroPressColumn.HeaderText = PressAxisLabel
         ' The cell format follows the units, so each unit shows a suitable number of decimals.
         BaroPressColumn.DefaultCellStyle.Format = GetPressUnitsFormat()
 
         ' Change the pressure values on the Baro data tab
         PressArea = BaroDataChart.ChartAreas("PressChartArea")
         AxisY = PressArea.AxisY
-        AxisY.Title = LevelAxisLabel
+        AxisY.Title = PressAxisLabel
         AxisY.LabelStyle.Format = GetPressUnitsFormat()
         ' The conversion keeps the zoom floor and scroll step at the same physical size, 1 m and
         ' 0.1 m, whatever units are selected.
@@ -187,13 +187,13 @@ Partial Public Class MainForm
         BaroDataChart.DataBind()
 
         ' Change the header for the pressure column for the Water data tab DataGridView.
-        WaterPressColumn.HeaderText = LevelAxisLabel
+        WaterPressColumn.HeaderText = PressAxisLabel
         WaterPressColumn.DefaultCellStyle.Format = GetPressUnitsFormat()
 
         ' Change the pressure values on the Water data tab
         PressArea = WaterDataChart.ChartAreas("PressChartArea")
         AxisY = PressArea.AxisY
-        AxisY.Title = LevelAxisLabel
+        AxisY.Title = PressAxisLabel
         AxisY.LabelStyle.Format = GetPressUnitsFormat()
         ' The same physical limits as the baro chart, converted to the selected units.
         AxisY.ScaleView.MinSize = PressToSelectedUnits(1)           ' minimum 1 m axis scale

@@ -311,7 +311,6 @@ CommsError:
     ' The old probe type is saved before the flags are cleared, because the branch below needs it.
     ' A baro probe never also runs the EC unset.
     Dim WasBaro As Boolean = ProbeIsBaro
-    Dim WasEco As Boolean = ProbeIsEco
     Dim WasEC As Boolean = ProbeIsEC
     ProbeIsBaro = False
     ProbeIsEco = False
@@ -399,10 +398,10 @@ CommsError:
     If ProbeIsEC Then
       SetupProbeECLabel.Enabled = True
       SetupProbeECVal.Enabled = True
-      Label2.Enabled = True
+      SetupProbeECUnits.Enabled = True
       SetupProbeSALLabel.Enabled = True
       SetupProbeSALVal.Enabled = True
-      Label3.Enabled = True
+      SetupProbeSALUnits.Enabled = True
       Setup_EC_Ref_Label.Enabled = True
       Setup_EC_REF_Val.Enabled = True
 
@@ -423,10 +422,10 @@ CommsError:
       SetupProbeECVal.Text = ""
       SetupProbeECVal.Enabled = False
       SetupProbeSALLabel.Enabled = False
-      Label2.Enabled = False
+      SetupProbeECUnits.Enabled = False
       SetupProbeSALVal.Text = ""
       SetupProbeSALVal.Enabled = False
-      Label3.Enabled = False
+      SetupProbeSALUnits.Enabled = False
 
       Setup_EC_Ref_Label.Enabled = False
       Setup_EC_REF_Val.Enabled = False

@@ -516,7 +516,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub CheckSitePositionsMatch()
-        Dim ProbeAltUsing As Integer?
+        Dim UserAltUsing As Integer?
         Dim UserLatUsing As Integer? = Nothing
         Dim UserLonUsing As Integer? = Nothing
         ' All-zero fields mean no position chosen. Latitude, longitude and altitude all stay
@@ -532,11 +532,11 @@ Partial Public Class MainForm
             If CType(SetupUserSiteLatHemi.SelectedItem, String) = "S" Then UserLatUsing = -UserLatUsing
             UserLonUsing = Convert.ToInt32(SetupUserSiteLonDeg.Value) * 600000 + Convert.ToInt32(SetupUserSiteLonMin.Value) * 10000 + Convert.ToInt32(SetupUserSiteLonFracMin.Value)
             If CType(SetupUserSiteLonHemi.SelectedItem, String) = "W" Then UserLonUsing = -UserLonUsing
-            ProbeAltUsing = Convert.ToInt32(SetupUserSiteAltVal.Value)
+            UserAltUsing = Convert.ToInt32(SetupUserSiteAltVal.Value)
         End If
         ' Nullable.Equals treats two Nothing values as equal, and Nothing against any number as
         ' different.
-        PositionsDiffer = Not Nullable.Equals(Of Integer)(ProbeSiteLat, UserLatUsing) OrElse Not Nullable.Equals(Of Integer)(ProbeSiteLon, UserLonUsing) OrElse Not Nullable.Equals(Of Integer)(ProbeSiteAlt, ProbeAltUsing)
+        PositionsDiffer = Not Nullable.Equals(Of Integer)(ProbeSiteLat, UserLatUsing) OrElse Not Nullable.Equals(Of Integer)(ProbeSiteLon, UserLonUsing) OrElse Not Nullable.Equals(Of Integer)(ProbeSiteAlt, UserAltUsing)
         If PositionsDiffer Then
             SetupUpdateSitePosButton.BackColor = ButtonHighlightColor
         Else

@@ -214,13 +214,13 @@ Partial Public Class MainForm
             End If
         End With
 
-        Dim exportSelection As Boolean = (WaterDataGrid.SelectedRows.Count <> 0 AndAlso _
+        Dim correctSelection As Boolean = (WaterDataGrid.SelectedRows.Count <> 0 AndAlso _
          CorrectSelectionDialog.ShowDialog() = Windows.Forms.DialogResult.Yes)
 
         Dim previousCursor As Cursor = Me.Cursor
         Me.Cursor = Cursors.WaitCursor
 
-        Dim rows As IEnumerable(Of DataGridViewRow) = GetGridRows(WaterDataGrid, exportSelection)
+        Dim rows As IEnumerable(Of DataGridViewRow) = GetGridRows(WaterDataGrid, correctSelection)
 
         Dim data As New List(Of PressEntry)()
         For Each row As DataGridViewRow In rows

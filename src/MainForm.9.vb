@@ -94,16 +94,16 @@ Partial Public Class MainForm
             End If
             prOrLevAvgNum += prOrLev
 
-            Dim tempC As Double = r.Cells(3).Value
-            If tempC < tempMinNum Then
-                tempMinNum = tempC
+            Dim temperature As Double = r.Cells(3).Value
+            If temperature < tempMinNum Then
+                tempMinNum = temperature
                 tempMinTime = r.Cells(0).Value
             End If
-            If tempC > tempMaxNum Then
-                tempMaxNum = tempC
+            If temperature > tempMaxNum Then
+                tempMaxNum = temperature
                 tempMaxTime = r.Cells(0).Value
             End If
-            tempAvgNum += tempC
+            tempAvgNum += temperature
 
         Next
 
@@ -245,7 +245,7 @@ Partial Public Class MainForm
         Dim tempAvg As String
 
         Dim salinityAvg, salinityMax, salinityMin, salRange As String
-        Dim ecMax, ecMinR, ecAvg As String
+        Dim ecMax, ecMin, ecAvg As String
         Dim salMaxTime, salMinTime As Date
         Dim ecMaxTime As Date
         Dim ecMinTime As Date
@@ -285,16 +285,16 @@ Partial Public Class MainForm
             End If
             prOrLevAvgNum += prOrLev
 
-            Dim tempC As Double = r.Cells(3).Value
-            If tempC < tempMinNum Then
-                tempMinNum = tempC
+            Dim temperature As Double = r.Cells(3).Value
+            If temperature < tempMinNum Then
+                tempMinNum = temperature
                 tempMinTime = r.Cells(0).Value
             End If
-            If tempC > tempMaxNum Then
-                tempMaxNum = tempC
+            If temperature > tempMaxNum Then
+                tempMaxNum = temperature
                 tempMaxTime = r.Cells(0).Value
             End If
-            tempAvgNum += tempC
+            tempAvgNum += temperature
 
             ' Column 4 holds salinity and column 5 conductivity, both converted late-bound like
             ' the columns before them.
@@ -351,9 +351,9 @@ Partial Public Class MainForm
         salinityMax = salinityMaxNum.ToString("#0.00") & " " & salinityUnits
         salRange = (salinityMaxNum - salinityMinNum).ToString("#0.00") & " " & salinityUnits
         salinityAvg = salinityAvgNum.ToString("#0.00") & " " & salinityUnits
-        ecMinR = ecMinNum.ToString("#0") & " " & condUnits
+        ecMin = ecMinNum.ToString("#0") & " " & condUnits
         ecMax = ecMaxNum.ToString("#0") & " " & condUnits
-        Dim rangeMax As String = (ecMaxNum - ecMinNum).ToString("#0") & " " & condUnits
+        Dim ecRange As String = (ecMaxNum - ecMinNum).ToString("#0") & " " & condUnits
         ecAvg = ecAvgNum.ToString("#0") & " " & condUnits
 
         'Prepare to save the file
@@ -405,8 +405,8 @@ Partial Public Class MainForm
                              "<b>Avg:</b> " & salinityAvg & "<br><br>" & _
                              "<b>-- CONDUCTIVITY --</b><br>" & _
                              "<b>Max:</b> " & ecMax & " on " & ecMaxTime.ToString("d") & " at " & ecMaxTime.ToString("HH:mm:ss") & "<br>" & _
-                             "<b>Min:</b> " & ecMinR & " on " & ecMinTime.ToString("d") & " at " & ecMinTime.ToString("HH:mm:ss") & "<br>" & _
-                             "<b>Range:</b> " & rangeMax & "<br>" & _
+                             "<b>Min:</b> " & ecMin & " on " & ecMinTime.ToString("d") & " at " & ecMinTime.ToString("HH:mm:ss") & "<br>" & _
+                             "<b>Range:</b> " & ecRange & "<br>" & _
                              "<b>Avg:</b> " & ecAvg & "<br><br>]]>" & vbCrLf & _
                 "        </description>" & vbCrLf & _
                 "        <styleUrl>#pushpin</styleUrl>" & vbCrLf & _
@@ -521,11 +521,11 @@ Partial Public Class MainForm
         ' 1 means the upload stopped early. Only finishing the loop sets it to 0.
         e.Result = 1
 
-        Dim percentage As Integer
+        Dim entryNr As Integer
 
-        ' percentage is a record index, not a percent. Each pass fetches the chunk of 8 records
-        ' starting at it, so 20 records take passes at 0, 8 and 16.
-        For percentage = 0 To LogEntryCount - 1 Step 8
+        ' Each pass fetches the chunk of 8 records starting at entryNr, so 20 records take passes
+        ' at 0, 8 and 16.
+        For entryNr = 0 To LogEntryCount - 1 Step 8
             'Perform the cancel when needed
             If worker.CancellationPending Then
                 ' A cancel leaves the loop the same way a normal finish does, so it also ends with
@@ -534,8 +534,8 @@ Partial Public Class MainForm
             End If
 
             'Report progress to the main thread
-            If ((percentage Mod 32) = 0) Then
-                worker.ReportProgress(percentage)
+            If ((entryNr Mod 32) = 0) Then
+                worker.ReportProgress(entryNr)
             End If
 
             'Get the log chunk
@@ -549,7 +549,7 @@ Partial Public Class MainForm
                 Try
                     ' The entries are appended to UploadData on this worker thread, so the UI
                     ' thread should read UploadData only after the worker completes.
-                    entries = GetLogEntries(percentage)
+                    entries = GetLogEntries(entryNr)
                 Catch ex As IOException
                     GoTo UploadDone
                 Catch ex As TimeoutException
@@ -574,17 +574,17 @@ Partial Public Class MainForm
             UploadData.AddRange(entries)
         Next
 
-        'Make sure the percentage is not too high
-        If percentage > LogEntryCount Then percentage = LogEntryCount
+        'Make sure the entry number is not too high
+        If entryNr > LogEntryCount Then entryNr = LogEntryCount
 
         'Report output success
         e.Result = 0
 
 UploadDone:
-        ' After a full run, percentage is one step past the last chunk start, e.g. 24 for 20
+        ' After a full run, entryNr is one step past the last chunk start, e.g. 24 for 20
         ' records, and the clamp above brings it to 20. On an early stop it is the start of the
         ' failed chunk, which is always below LogEntryCount.
-        worker.ReportProgress(percentage)
+        worker.ReportProgress(entryNr)
 
         'Pause needed if output was successful (to display 100% on the worker thread)
         If CInt(e.Result) = 0 Then

@@ -31,10 +31,10 @@ Partial Class MainForm
         Me.SetupProbeDataGroupBox = New System.Windows.Forms.GroupBox()
         Me.SetupProbeSALLabel = New System.Windows.Forms.Label()
         Me.SetupProbeSALVal = New System.Windows.Forms.TextBox()
-        Me.Label3 = New System.Windows.Forms.Label()
+        Me.SetupProbeSALUnits = New System.Windows.Forms.Label()
         Me.SetupProbeECLabel = New System.Windows.Forms.Label()
         Me.SetupProbeECVal = New System.Windows.Forms.TextBox()
-        Me.Label2 = New System.Windows.Forms.Label()
+        Me.SetupProbeECUnits = New System.Windows.Forms.Label()
         Me.SetupProbePressLabel = New System.Windows.Forms.Label()
         Me.SetupProbePressVal = New System.Windows.Forms.TextBox()
         Me.SetupProbePressUnits = New System.Windows.Forms.Label()
@@ -585,10 +585,10 @@ Partial Class MainForm
         '
         Me.SetupProbeDataGroupBox.Controls.Add(Me.SetupProbeSALLabel)
         Me.SetupProbeDataGroupBox.Controls.Add(Me.SetupProbeSALVal)
-        Me.SetupProbeDataGroupBox.Controls.Add(Me.Label3)
+        Me.SetupProbeDataGroupBox.Controls.Add(Me.SetupProbeSALUnits)
         Me.SetupProbeDataGroupBox.Controls.Add(Me.SetupProbeECLabel)
         Me.SetupProbeDataGroupBox.Controls.Add(Me.SetupProbeECVal)
-        Me.SetupProbeDataGroupBox.Controls.Add(Me.Label2)
+        Me.SetupProbeDataGroupBox.Controls.Add(Me.SetupProbeECUnits)
         Me.SetupProbeDataGroupBox.Controls.Add(Me.SetupProbePressLabel)
         Me.SetupProbeDataGroupBox.Controls.Add(Me.SetupProbePressVal)
         Me.SetupProbeDataGroupBox.Controls.Add(Me.SetupProbePressUnits)
@@ -626,14 +626,14 @@ Partial Class MainForm
         Me.SetupProbeSALVal.TabIndex = 10
         Me.SetupProbeSALVal.TabStop = False
         '
-        'Label3
+        'SetupProbeSALUnits
         '
-        Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(167, 83)
-        Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(29, 13)
-        Me.Label3.TabIndex = 11
-        Me.Label3.Text = "PSU"
+        Me.SetupProbeSALUnits.AutoSize = True
+        Me.SetupProbeSALUnits.Location = New System.Drawing.Point(167, 83)
+        Me.SetupProbeSALUnits.Name = "SetupProbeSALUnits"
+        Me.SetupProbeSALUnits.Size = New System.Drawing.Size(29, 13)
+        Me.SetupProbeSALUnits.TabIndex = 11
+        Me.SetupProbeSALUnits.Text = "PSU"
         '
         'SetupProbeECLabel
         '
@@ -657,14 +657,14 @@ Partial Class MainForm
         Me.SetupProbeECVal.TabIndex = 7
         Me.SetupProbeECVal.TabStop = False
         '
-        'Label2
+        'SetupProbeECUnits
         '
-        Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(166, 64)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(39, 13)
-        Me.Label2.TabIndex = 8
-        Me.Label2.Text = "uS/cm"
+        Me.SetupProbeECUnits.AutoSize = True
+        Me.SetupProbeECUnits.Location = New System.Drawing.Point(166, 64)
+        Me.SetupProbeECUnits.Name = "SetupProbeECUnits"
+        Me.SetupProbeECUnits.Size = New System.Drawing.Size(39, 13)
+        Me.SetupProbeECUnits.TabIndex = 8
+        Me.SetupProbeECUnits.Text = "uS/cm"
         '
         'SetupProbePressLabel
         '

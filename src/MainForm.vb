@@ -82,10 +82,10 @@ Partial Public Class MainForm
     Friend WithEvents LevelDataChart As System.Windows.Forms.DataVisualization.Charting.Chart
     Friend WithEvents SetupProbeSALLabel As System.Windows.Forms.Label
     Friend WithEvents SetupProbeSALVal As System.Windows.Forms.TextBox
-    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents SetupProbeSALUnits As System.Windows.Forms.Label
     Friend WithEvents SetupProbeECLabel As System.Windows.Forms.Label
     Friend WithEvents SetupProbeECVal As System.Windows.Forms.TextBox
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents SetupProbeECUnits As System.Windows.Forms.Label
     Friend WithEvents Setup_EC_Ref_Label As System.Windows.Forms.Label
     Friend WithEvents Setup_EC_REF_Val As System.Windows.Forms.ComboBox
     Friend WithEvents SetupECCellLabel As System.Windows.Forms.Label
