@@ -224,7 +224,6 @@ Public Class LevelLog
         TempSal
         RealEC
     End Enum
-    Private Const BaroCoverThreshold As Integer = 6
 
     ' simple method to average a number of levels entries together
     ' divided up either by zero (RunOme) or time increments (blind logs)

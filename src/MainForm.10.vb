@@ -333,8 +333,9 @@ Partial Public Class MainForm
     ' Get the next 8 (modulo 4096) entries as a block.
     ' We generally get less because we only want and get actual measurements.
     ' The array dimensions are one higher than the number of entries retrieved at once.
-    Dim LogMeasures(8) As Boolean, LogTimes(8) As DateTime, LogTemps(8), LogPresses(8) As Double, LogEvents(8) As Boolean, _
-    LogECs(8) As Double
+    Dim LogMeasures(LogEntriesPerBlock) As Boolean, LogTimes(LogEntriesPerBlock) As DateTime, _
+    LogTemps(LogEntriesPerBlock), LogPresses(LogEntriesPerBlock) As Double, LogEvents(LogEntriesPerBlock) As Boolean, _
+    LogECs(LogEntriesPerBlock) As Double
     '
     If Not MeterDetected Then
       If Not ProbeIsEC Then LeveLine.PcGetLogEntries(entryNr, LogMeasures, LogTimes, LogTemps, LogPresses, LogEvents)
@@ -342,7 +343,7 @@ Partial Public Class MainForm
     End If
     If MeterDetected Then LeveLine.PcGetECLogEntries(entryNr, LogMeasures, LogTimes, LogTemps, LogPresses, LogEvents, LogECs)
 
-    For i As Integer = 0 To 7
+    For i As Integer = 0 To LogEntriesPerBlock - 1
       ' Entries not flagged as measurements are dropped, so a block yields 0 to 8 entries. Only
       ' indices 0 to 7 are read.
       If LogMeasures(i) Then LogEntries.Add(New PressEntry(LogTimes(i), LogTemps(i), LogPresses(i), LogEvents(i), LogECs(i)))

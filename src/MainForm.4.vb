@@ -177,11 +177,11 @@ Partial Public Class MainForm
         AxisY.LabelStyle.Format = GetPressUnitsFormat()
         ' The conversion keeps the zoom floor and scroll step at the same physical size, 1 m and
         ' 0.1 m, whatever units are selected.
-        AxisY.ScaleView.MinSize = PressToSelectedUnits(1)           ' minimum 1 m axis scale
-        AxisY.ScaleView.SmallScrollMinSize = PressToSelectedUnits(0.1) ' small scroll minimum change 0.1 m
+        AxisY.ScaleView.MinSize = PressToSelectedUnits(PressAxisMinSize)           ' minimum 1 m axis scale
+        AxisY.ScaleView.SmallScrollMinSize = PressToSelectedUnits(PressAxisInterval) ' small scroll minimum change 0.1 m
         ' This only clears the local reference. The chart keeps its axis.
         AxisY = Nothing
-        PressArea.CursorY.Interval = PressToSelectedUnits(0.1)        ' Set cursor interval to 0.1 m
+        PressArea.CursorY.Interval = PressToSelectedUnits(PressAxisInterval)        ' Set cursor interval to 0.1 m
         PressArea = Nothing
         ' Rebinding redraws the series with the new axis format.
         BaroDataChart.DataBind()
@@ -196,10 +196,10 @@ Partial Public Class MainForm
         AxisY.Title = PressAxisLabel
         AxisY.LabelStyle.Format = GetPressUnitsFormat()
         ' The same physical limits as the baro chart, converted to the selected units.
-        AxisY.ScaleView.MinSize = PressToSelectedUnits(1)           ' minimum 1 m axis scale
-        AxisY.ScaleView.SmallScrollMinSize = PressToSelectedUnits(0.1) ' small scroll minimum change 0.1 m
+        AxisY.ScaleView.MinSize = PressToSelectedUnits(PressAxisMinSize)           ' minimum 1 m axis scale
+        AxisY.ScaleView.SmallScrollMinSize = PressToSelectedUnits(PressAxisInterval) ' small scroll minimum change 0.1 m
         AxisY = Nothing
-        PressArea.CursorY.Interval = PressToSelectedUnits(0.1)        ' Set cursor interval to 0.1 m
+        PressArea.CursorY.Interval = PressToSelectedUnits(PressAxisInterval)        ' Set cursor interval to 0.1 m
         PressArea = Nothing
         ' Rebinding redraws the water chart in the new units.
         WaterDataChart.DataBind()
@@ -241,10 +241,10 @@ Partial Public Class MainForm
         ' LevelAxisMinSize is converted with the same function as 0.001 (1 mm), so it is given in
         ' metres.
         AxisY.ScaleView.MinSize = LevelToSelectedUnits(LevelAxisMinSize)    ' minimum axis scale
-        AxisY.ScaleView.SmallScrollMinSize = LevelToSelectedUnits(0.001)  ' small scroll minimum change 1 mm
+        AxisY.ScaleView.SmallScrollMinSize = LevelToSelectedUnits(LevelAxisInterval)  ' small scroll minimum change 1 mm
         AxisY = Nothing
         ' The cursor steps in 1 mm, shown in whatever units are selected.
-        LevelArea.CursorY.Interval = LevelToSelectedUnits(0.001)                    ' Cursor interval fixed at 1 mm
+        LevelArea.CursorY.Interval = LevelToSelectedUnits(LevelAxisInterval)                    ' Cursor interval fixed at 1 mm
         LevelArea = Nothing
         LevelDataChart.DataBind()                                           ' Refresh the level chart
 

@@ -379,10 +379,10 @@ Partial Public Class MainForm
             IgnorePressLimitChange = True
             ' Pressure limits range from 0.1 to 500 in the base pressure units, converted into the
             ' units shown.
-            .Minimum = Units.PressToSelectedUnits(0.1)
-            .Maximum = Units.PressToSelectedUnits(500.0)
+            .Minimum = Units.PressToSelectedUnits(PressLimitInc)
+            .Maximum = Units.PressToSelectedUnits(PressLimitMax)
             .DecimalPlaces = Units.GetPressUnitsDecimalPlaces
-            .Increment = Units.PressToSelectedUnits(0.1)
+            .Increment = Units.PressToSelectedUnits(PressLimitInc)
             Dim tempVal As Decimal = Units.PressToSelectedUnits(UserPressLimit)
             ' The converted value is clamped first, because setting a NumericUpDown Value outside
             ' Minimum and Maximum throws.
@@ -405,10 +405,10 @@ Partial Public Class MainForm
             IgnorePressLimitChange = True
             ' The level minimum and step follow a 0.1 pressure step converted to level. The 500
             ' maximum is taken directly as a level.
-            .Minimum = Units.LevelToSelectedUnits(Units.PressLimitToLevelLimit(0.1))
-            .Maximum = Units.LevelToSelectedUnits(500.0)
+            .Minimum = Units.LevelToSelectedUnits(Units.PressLimitToLevelLimit(PressLimitInc))
+            .Maximum = Units.LevelToSelectedUnits(LevelLimitMax)
             .DecimalPlaces = Units.GetLevelUnitsDecimalPlaces()
-            .Increment = Units.LevelToSelectedUnits(Units.PressLimitToLevelLimit(0.1))
+            .Increment = Units.LevelToSelectedUnits(Units.PressLimitToLevelLimit(PressLimitInc))
             Dim tempVal As Decimal = Units.LevelToSelectedUnits(Units.PressLimitToLevelLimit(UserPressLimit))
             If tempVal < .Minimum Then tempVal = .Minimum
             If tempVal > .Maximum Then tempVal = .Maximum
@@ -448,12 +448,12 @@ Partial Public Class MainForm
     Private Sub ChangeTempLimitUnits()
         With SetupUserTempLimitVal
             IgnoreTempLimitChange = True
-            .Minimum = Units.TempDiffToSelectedUnits(0.1)
+            .Minimum = Units.TempDiffToSelectedUnits(TempLimitInc)
             ' The upper bound comes from TempLimitMax, and the lower bound and step are 0.1 of a
             ' temperature difference.
             .Maximum = Units.TempDiffToSelectedUnits(TempLimitMax)
             .DecimalPlaces = Units.GetTempUnitsDecimalPlaces
-            .Increment = Units.TempDiffToSelectedUnits(0.1)
+            .Increment = Units.TempDiffToSelectedUnits(TempLimitInc)
             ' Limits are temperature differences, so converting them between scales uses the
             ' difference conversion.
             Dim tempVal As Decimal = Units.TempDiffToSelectedUnits(UserTempLimit)

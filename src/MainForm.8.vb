@@ -337,7 +337,7 @@ Partial Public Class MainForm
             .Minimum = CDec(Units.PressToSelectedUnits(BaroOffsetMin))
             .Maximum = CDec(Units.PressToSelectedUnits(BaroOffsetMax))
             .DecimalPlaces = Units.GetPressUnitsDecimalPlaces()
-            .Increment = CDec(Units.PressToSelectedUnits(0.1R))
+            .Increment = CDec(Units.PressToSelectedUnits(BaroOffsetInc))
             Dim value As Decimal = CDec(Units.PressToSelectedUnits(BaroOffset))
             If value < .Minimum Then
                 value = .Minimum
@@ -406,7 +406,7 @@ Partial Public Class MainForm
             .Minimum = CDec(Units.LevelToSelectedUnits(-LevelOffsetMax))
             .Maximum = CDec(Units.LevelToSelectedUnits(LevelOffsetMax))
             .DecimalPlaces = Units.GetLevelUnitsDecimalPlaces()
-            .Increment = CDec(Units.LevelToSelectedUnits(0.001R))
+            .Increment = CDec(Units.LevelToSelectedUnits(LevelOffsetInc))
             Dim value As Decimal = CDec(Units.LevelToSelectedUnits(LevelOffset))
             If value < .Minimum Then
                 value = .Minimum

@@ -65,10 +65,10 @@ Partial Public Class MainForm
         ' rows must hold at least one row. Indexing an empty sequence gives Nothing, so .Cells
         ' fails, and the averages would divide by zero. Indexing and Count walk the sequence from
         ' its start, and a selection query is run again each time.
-        startDateCell = rows(0).Cells(0).FormattedValue.ToString()
-        startTimeCell = rows(0).Cells(1).FormattedValue.ToString()
-        stopDateCell = rows(rows.Count - 1).Cells(0).FormattedValue.ToString()
-        stopTimeCell = rows(rows.Count - 1).Cells(1).FormattedValue.ToString()
+        startDateCell = rows(0).Cells(DateColNr).FormattedValue.ToString()
+        startTimeCell = rows(0).Cells(TimeColNr).FormattedValue.ToString()
+        stopDateCell = rows(rows.Count - 1).Cells(DateColNr).FormattedValue.ToString()
+        stopTimeCell = rows(rows.Count - 1).Cells(TimeColNr).FormattedValue.ToString()
 
         ' Starting at the extreme values lets the first row set both min and max. The strict
         ' comparisons keep the earliest time when a value repeats.
@@ -82,26 +82,26 @@ Partial Public Class MainForm
         For Each r As DataGridViewRow In rows
             ' Column 2 holds pressure or level, 3 temperature, and 0 the timestamp as a Date. The
             ' cell values are converted late-bound, so a non-numeric cell throws here.
-            Dim prOrLev As Double = r.Cells(2).Value
+            Dim prOrLev As Double = r.Cells(PrOrLevColNr).Value
 
             If prOrLev < prOrLevMinNum Then
                 prOrLevMinNum = prOrLev
-                prOrLevMinTime = r.Cells(0).Value
+                prOrLevMinTime = r.Cells(DateColNr).Value
             End If
             If prOrLev > prOrLevMaxNum Then
                 prOrLevMaxNum = prOrLev
-                prOrLevMaxTime = r.Cells(0).Value
+                prOrLevMaxTime = r.Cells(DateColNr).Value
             End If
             prOrLevAvgNum += prOrLev
 
-            Dim temperature As Double = r.Cells(3).Value
+            Dim temperature As Double = r.Cells(TempColNr).Value
             If temperature < tempMinNum Then
                 tempMinNum = temperature
-                tempMinTime = r.Cells(0).Value
+                tempMinTime = r.Cells(DateColNr).Value
             End If
             If temperature > tempMaxNum Then
                 tempMaxNum = temperature
-                tempMaxTime = r.Cells(0).Value
+                tempMaxTime = r.Cells(DateColNr).Value
             End If
             tempAvgNum += temperature
 
@@ -253,10 +253,10 @@ Partial Public Class MainForm
 
         ' rows must hold at least one row, or indexing gives Nothing and the averages divide by
         ' zero. Each index and Count walks the sequence from its start.
-        startDateCell = rows(0).Cells(0).FormattedValue.ToString()
-        startTimeCell = rows(0).Cells(1).FormattedValue.ToString()
-        stopDateCell = rows(rows.Count - 1).Cells(0).FormattedValue.ToString()
-        stopTimeCell = rows(rows.Count - 1).Cells(1).FormattedValue.ToString()
+        startDateCell = rows(0).Cells(DateColNr).FormattedValue.ToString()
+        startTimeCell = rows(0).Cells(TimeColNr).FormattedValue.ToString()
+        stopDateCell = rows(rows.Count - 1).Cells(DateColNr).FormattedValue.ToString()
+        stopTimeCell = rows(rows.Count - 1).Cells(TimeColNr).FormattedValue.ToString()
 
         Dim prOrLevMinNum As Double = Double.MaxValue
         Dim prOrLevMaxNum As Double = Double.MinValue
@@ -273,50 +273,50 @@ Partial Public Class MainForm
 
 
         For Each r As DataGridViewRow In rows
-            Dim prOrLev As Double = r.Cells(2).Value
+            Dim prOrLev As Double = r.Cells(PrOrLevColNr).Value
 
             If prOrLev < prOrLevMinNum Then
                 prOrLevMinNum = prOrLev
-                prOrLevMinTime = r.Cells(0).Value
+                prOrLevMinTime = r.Cells(DateColNr).Value
             End If
             If prOrLev > prOrLevMaxNum Then
                 prOrLevMaxNum = prOrLev
-                prOrLevMaxTime = r.Cells(0).Value
+                prOrLevMaxTime = r.Cells(DateColNr).Value
             End If
             prOrLevAvgNum += prOrLev
 
-            Dim temperature As Double = r.Cells(3).Value
+            Dim temperature As Double = r.Cells(TempColNr).Value
             If temperature < tempMinNum Then
                 tempMinNum = temperature
-                tempMinTime = r.Cells(0).Value
+                tempMinTime = r.Cells(DateColNr).Value
             End If
             If temperature > tempMaxNum Then
                 tempMaxNum = temperature
-                tempMaxTime = r.Cells(0).Value
+                tempMaxTime = r.Cells(DateColNr).Value
             End If
             tempAvgNum += temperature
 
             ' Column 4 holds salinity and column 5 conductivity, both converted late-bound like
             ' the columns before them.
-            Dim salinity As Double = r.Cells(4).Value
+            Dim salinity As Double = r.Cells(SalColNr).Value
             If salinity < salinityMinNum Then
                 salinityMinNum = salinity
-                salMinTime = r.Cells(0).Value
+                salMinTime = r.Cells(DateColNr).Value
             End If
             If salinity > salinityMaxNum Then
                 salinityMaxNum = salinity
-                salMaxTime = r.Cells(0).Value
+                salMaxTime = r.Cells(DateColNr).Value
             End If
             salinityAvgNum += salinity
 
-            Dim ec As Double = r.Cells(5).Value
+            Dim ec As Double = r.Cells(ECColNr).Value
             If ec < ecMinNum Then
                 ecMinNum = ec
-                ecMinTime = r.Cells(0).Value
+                ecMinTime = r.Cells(DateColNr).Value
             End If
             If ec > ecMaxNum Then
                 ecMaxNum = ec
-                ecMaxTime = r.Cells(0).Value
+                ecMaxTime = r.Cells(DateColNr).Value
             End If
             ecAvgNum += ec
         Next
@@ -525,7 +525,7 @@ Partial Public Class MainForm
 
         ' Each pass fetches the chunk of 8 records starting at entryNr, so 20 records take passes
         ' at 0, 8 and 16.
-        For entryNr = 0 To LogEntryCount - 1 Step 8
+        For entryNr = 0 To LogEntryCount - 1 Step LeveLineComms.LogEntriesPerBlock
             'Perform the cancel when needed
             If worker.CancellationPending Then
                 ' A cancel leaves the loop the same way a normal finish does, so it also ends with
