@@ -160,8 +160,8 @@ Public Class LevelLog
         ' Gravity is computed only when both coordinates are set, though only latitude enters the
         ' formula; otherwise standard gravity is used.
         If Site.Lat IsNot Nothing AndAlso Site.Lon IsNot Nothing Then
-            Dim sink As Double = Math.Pow(Math.Sin(Site.Lat.Value * Math.PI / 108000000.0), 2)
-            GravAccel = Grav_K0 * (1.0 + Grav_K1 * sink) / Math.Sqrt(1.0 + Grav_K2 * sink)
+            Dim sinLatSquared As Double = Math.Pow(Math.Sin(Site.Lat.Value * Math.PI / 108000000.0), 2)
+            GravAccel = Grav_K0 * (1.0 + Grav_K1 * sinLatSquared) / Math.Sqrt(1.0 + Grav_K2 * sinLatSquared)
         Else
             GravAccel = Grav_Std
         End If

@@ -29,27 +29,21 @@ Partial Public Class MainForm
     ' Form Load Event
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim SelIndex As Integer
-
         ' Show version number in the Main Form title bar.
         Me.Text = String.Format(Me.Text, "2", "01")
 
         ' Get latest units from saved settings and set comboboxes to match
-        SelIndex = My.Settings.TempUnits               ' Temp units
         ' Setting SelectedIndex raises SelectedIndexChanged when the value changes, so the unit
         ' handlers below run here. They write the same index back to My.Settings and relabel the
         ' grids and charts. A saved index outside the item list throws
         ' ArgumentOutOfRangeException.
-        SetupTempUnitsVal.SelectedIndex = SelIndex        ' Write setting value to ComboBox.
-        SelIndex = My.Settings.PressUnits              ' Pressure units
-        SetupPressUnitsVal.SelectedIndex = SelIndex       ' Write setting value to ComboBox.
-        SelIndex = My.Settings.LevelUnits              ' Level units
-        SetupLevelUnitsVal.SelectedIndex = SelIndex       ' Write setting value to ComboBox.
+        SetupTempUnitsVal.SelectedIndex = My.Settings.TempUnits         ' Temp units
+        SetupPressUnitsVal.SelectedIndex = My.Settings.PressUnits       ' Pressure units
+        SetupLevelUnitsVal.SelectedIndex = My.Settings.LevelUnits       ' Level units
 
         ' Set default EC_REF units
-        SelIndex = My.Settings.ECUnits              ' EC reference units
         ' A saved index outside the item list throws ArgumentOutOfRangeException.
-        Setup_EC_REF_Val.SelectedIndex = SelIndex       ' Write setting value to ComboBox.
+        Setup_EC_REF_Val.SelectedIndex = My.Settings.ECUnits            ' EC reference units
 
         SetupUserSiteLatHemi.SelectedItem = "N"
         SetupUserSiteLonHemi.SelectedItem = "E"
@@ -179,10 +173,7 @@ Partial Public Class MainForm
         ' 0.1 m, whatever units are selected.
         AxisY.ScaleView.MinSize = PressToSelectedUnits(PressAxisMinSize)           ' minimum 1 m axis scale
         AxisY.ScaleView.SmallScrollMinSize = PressToSelectedUnits(PressAxisInterval) ' small scroll minimum change 0.1 m
-        ' This only clears the local reference. The chart keeps its axis.
-        AxisY = Nothing
         PressArea.CursorY.Interval = PressToSelectedUnits(PressAxisInterval)        ' Set cursor interval to 0.1 m
-        PressArea = Nothing
         ' Rebinding redraws the series with the new axis format.
         BaroDataChart.DataBind()
 
@@ -198,9 +189,7 @@ Partial Public Class MainForm
         ' The same physical limits as the baro chart, converted to the selected units.
         AxisY.ScaleView.MinSize = PressToSelectedUnits(PressAxisMinSize)           ' minimum 1 m axis scale
         AxisY.ScaleView.SmallScrollMinSize = PressToSelectedUnits(PressAxisInterval) ' small scroll minimum change 0.1 m
-        AxisY = Nothing
         PressArea.CursorY.Interval = PressToSelectedUnits(PressAxisInterval)        ' Set cursor interval to 0.1 m
-        PressArea = Nothing
         ' Rebinding redraws the water chart in the new units.
         WaterDataChart.DataBind()
 
@@ -242,10 +231,8 @@ Partial Public Class MainForm
         ' metres.
         AxisY.ScaleView.MinSize = LevelToSelectedUnits(LevelAxisMinSize)    ' minimum axis scale
         AxisY.ScaleView.SmallScrollMinSize = LevelToSelectedUnits(LevelAxisInterval)  ' small scroll minimum change 1 mm
-        AxisY = Nothing
         ' The cursor steps in 1 mm, shown in whatever units are selected.
         LevelArea.CursorY.Interval = LevelToSelectedUnits(LevelAxisInterval)                    ' Cursor interval fixed at 1 mm
-        LevelArea = Nothing
         LevelDataChart.DataBind()                                           ' Refresh the level chart
 
     End Sub

@@ -36,9 +36,8 @@ Partial Public Class MainForm
                 Dim obj As Object = formatter.Deserialize(file)
                 If TypeOf obj Is PressLog Then
                     ' success
-                    Dim data As PressLog = CType(obj, PressLog)
                     WaterNotSaved = False
-                    Return data
+                    Return CType(obj, PressLog)
                 End If
             Catch ex As SerializationException
                 ' invalid file

@@ -504,8 +504,6 @@ Partial Public Class MainForm
     End Function
 
     Private Function GetGridRows(ByVal dataGrid As DataGridView, ByVal selected As Boolean) As IEnumerable(Of DataGridViewRow)
-        Dim itemRows As New List(Of DataGridViewRow)
-
         If selected Then
             ' Deferred query: SelectedRows is read again every time the result is enumerated.
             Return From r As DataGridViewRow In dataGrid.SelectedRows

@@ -98,7 +98,7 @@ Public Class OSGB
         ' This is a coarse prefilter from 50° to 60° N and 8° W to 3° E. A missing latitude or
         ' longitude also gives Inval.
         If Not lat.HasValue OrElse Not lon.HasValue OrElse _
-            lat.Value < CInt(30 * 1000 * 1000) OrElse lat.Value > CInt(36 * 1000 * 1000) OrElse _
+            lat.Value < 30 * 1000 * 1000 OrElse lat.Value > 36 * 1000 * 1000 OrElse _
             lon.Value < CInt(-4.8 * 1000 * 1000) OrElse lon.Value > CInt(1.8 * 1000 * 1000) Then
             Return Inval
         End If
@@ -115,11 +115,11 @@ Public Class OSGB
         Dim rho As Double = Math.Pow(nu, 3) * (1 - e2) / (a * a)
 
         ' This is the ratio nu/rho, used by the series terms below.
-        Dim nu2 = nu / rho
+        Dim nuOverRho = nu / rho
 
-        Dim c3 As Double = nu2 - Math.Pow(tan_phi, 2)
-        Dim c4 As Double = 9 * nu2 - 4 - Math.Pow(tan_phi, 2)
-        Dim c5 As Double = 5 - 18 * Math.Pow(tan_phi, 2) + Math.Pow(tan_phi, 4) + 14 * nu2 - 14 - 58 * Math.Pow(tan_phi, 2) * (nu2 - 1)
+        Dim c3 As Double = nuOverRho - Math.Pow(tan_phi, 2)
+        Dim c4 As Double = 9 * nuOverRho - 4 - Math.Pow(tan_phi, 2)
+        Dim c5 As Double = 5 - 18 * Math.Pow(tan_phi, 2) + Math.Pow(tan_phi, 4) + 14 * nuOverRho - 14 - 58 * Math.Pow(tan_phi, 2) * (nuOverRho - 1)
         Dim c6 As Double = 61 - 58 * Math.Pow(tan_phi, 2) + Math.Pow(tan_phi, 4)
 
         Dim x As Double = nu * (lambda * cos_phi + Math.Pow(lambda, 3) * Math.Pow(cos_phi, 3) * c3 / 6 + Math.Pow(lambda, 5) * Math.Pow(cos_phi, 5) * c5 / 120)
@@ -131,7 +131,7 @@ Public Class OSGB
         y += -100000
 
         ' Reject points that fall outside the grid.
-        If x < 0 OrElse x >= CInt(70 * 10 * 1000) OrElse y < 0 OrElse y >= CInt(100 * 10 * 1000) Then
+        If x < 0 OrElse x >= 70 * 10 * 1000 OrElse y < 0 OrElse y >= 100 * 10 * 1000 Then
             Return Inval
         End If
 
@@ -141,8 +141,8 @@ Public Class OSGB
 
         ' These are the digits inside the square at 100 m resolution. For example, x = 451234
         ' gives xidx 4 and xh 512.
-        Dim xh As Integer = CInt(Math.Floor(CDbl(x) / 100)) Mod 1000
-        Dim yh As Integer = CInt(Math.Floor(CDbl(y) / 100)) Mod 1000
+        Dim xh As Integer = CInt(Math.Floor(x / 100)) Mod 1000
+        Dim yh As Integer = CInt(Math.Floor(y / 100)) Mod 1000
 
         Return (GridCodes(yidx, xidx) & " " & xh.ToString("D3") & " " & yh.ToString("D3"))
     End Function

@@ -195,7 +195,7 @@ Public Class Units
 
         ' Input is in 1/10000 minutes, so one degree is 600000. For example, 31234567 gives "N 52°
         ' 03.4567'". The sign picks N or S, and the magnitude comes from the absolute value.
-        Return (If(lat >= 0, "N", "S") & " " & (Math.Abs(lat.Value) \ 600000I).ToString("D2") & "° " & (CDbl(Math.Abs(lat.Value) Mod 600000I) / 10000.0).ToString("00.0000") & "'")
+        Return (If(lat >= 0, "N", "S") & " " & (Math.Abs(lat.Value) \ 600000I).ToString("D2") & "° " & ((Math.Abs(lat.Value) Mod 600000I) / 10000.0).ToString("00.0000") & "'")
     End Function
 
     Public Shared Function FormatLon(ByVal lon As Integer?) As String
@@ -204,7 +204,7 @@ Public Class Units
         End If
 
         ' Longitude degrees are padded to three digits, unlike latitude's two.
-        Return (If(lon >= 0, "E", "W") & " " & (Math.Abs(lon.Value) \ 600000I).ToString("D3") & "° " & (CDbl(Math.Abs(lon.Value) Mod 600000I) / 10000.0).ToString("00.0000") & "'")
+        Return (If(lon >= 0, "E", "W") & " " & (Math.Abs(lon.Value) \ 600000I).ToString("D3") & "° " & ((Math.Abs(lon.Value) Mod 600000I) / 10000.0).ToString("00.0000") & "'")
     End Function
 
     Public Shared Function FormatAlt(ByVal alt As Integer?) As String
