@@ -43,7 +43,7 @@ Public Class LeveLineComms
     Private Resp As String
     Private BinResp() As Byte
 
-    Private Stpwtch As New Stopwatch()
+    Private Watch As New Stopwatch()
     Private TurnAroundTicks As Long
 
     Public Class InvalRespException
@@ -1302,7 +1302,7 @@ Public Class LeveLineComms
     ''' <param name="ticks">Turnaround time in stopwatch ticks</param>
     Private Sub StartTurnAround(ticks As Long)
         TurnAroundTicks = ticks
-        Stpwtch.Restart()
+        Watch.Restart()
     End Sub
 
     ''' <summary>
@@ -1311,9 +1311,9 @@ Public Class LeveLineComms
     Private Sub WaitTurnAround()
         ' A running stopwatch means a turnaround is pending. Stopping it after the wait makes
         ' later calls return at once until StartTurnAround runs again.
-        If Stpwtch.IsRunning Then
-            Do While Stpwtch.ElapsedTicks < TurnAroundTicks : Loop
-            Stpwtch.Stop()
+        If Watch.IsRunning Then
+            Do While Watch.ElapsedTicks < TurnAroundTicks : Loop
+            Watch.Stop()
         End If
     End Sub
 
@@ -1324,9 +1324,9 @@ Public Class LeveLineComms
     Private Sub Delay(ticks As Long)
         ' Restarts the stopwatch that also times the turnaround, which discards any pending
         ' turnaround. Call WaitTurnAround first.
-        Stpwtch.Restart()
-        Do While Stpwtch.ElapsedTicks < ticks : Loop
-        Stpwtch.Stop()
+        Watch.Restart()
+        Do While Watch.ElapsedTicks < ticks : Loop
+        Watch.Stop()
     End Sub
 #End Region
 
