@@ -5,7 +5,7 @@ Imports LeveLink.LeveLineComms
 Partial Public Class MainForm
   Inherits Form
 
-  Private Delegate Sub EnableFileButsDelegate()
+  Private Delegate Sub EnableFileButtonsDelegate()
 
   ' Finish a log upload: close the port, restore the UI and show the uploaded data.
   Private Sub GetLogWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles GetLogWorker.RunWorkerCompleted

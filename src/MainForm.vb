@@ -522,7 +522,7 @@ Partial Public Class MainForm
     Private UploadDataBindingSource As BindingSource
     Private UploadDataGrid As DataGridView
     Private UploadDataChart As System.Windows.Forms.DataVisualization.Charting.Chart
-    Private EnableFileButtons As EnableFileButsDelegate
+    Private EnableFileButtons As EnableFileButtonsDelegate
 
 
 #End Region
